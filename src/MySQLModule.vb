@@ -5,7 +5,7 @@ Imports MySql.Data.MySqlClient
 ''' Each call opens and closes the connection itself.
 ''' </summary>
 Module MySQLModule
-    Private Const LocalHostIP As String = "192.168.0.250"
+    Private LocalHostIP As String = If(Environment.GetEnvironmentVariable("MYSQL_HOST"), "192.168.0.250")
     Private Const DataBaseName As String = "telranorOrderDB"
     Private Const UserDataBaseName As String = "telranorAccountDB"
     Private Const UserName As String = "root"
@@ -55,6 +55,7 @@ Module MySQLModule
     Private Function Database_Use() As Boolean
         Try
             DBOpen()
+            sqlCmd.Parameters.Clear()
             sqlCmd.CommandText = "USE telranorOrderDB;"
             sqlCmd.Connection = sqlCon
             sqlCmd.ExecuteNonQuery()
@@ -69,10 +70,11 @@ Module MySQLModule
     ''' Runs a statement that returns no rows. The connection is closed on both the success and the
     ''' error path, and False is returned after the error is shown.
     ''' </summary>
-    Public Function DBCommand(ByVal cmdStr As String) As Boolean
+    Public Function DBCommand(ByVal cmdStr As String, ParamArray params() As MySqlParameter) As Boolean
         Try
             Database_Use()
             sqlCmd.CommandText = cmdStr
+            sqlCmd.Parameters.AddRange(params)
             sqlCmd.Connection = sqlCon
             sqlCmd.ExecuteNonQuery()
             Call DBClose()
@@ -111,7 +113,7 @@ Module MySQLModule
     ''' return is rows times fields, so 3 rows of 4 columns return 12. A return of 0 means either no
     ''' rows or an error.
     ''' </summary>
-    Public Function DBQueryReader(cmdStr As String) As Integer
+    Public Function DBQueryReader(cmdStr As String, ParamArray params() As MySqlParameter) As Integer
         Dim sqlType As Boolean = True
         Dim fieldCounts As Integer
         Dim fieldType As String
@@ -121,6 +123,7 @@ Module MySQLModule
         Try
             Call Database_Use()
             sqlCmd.CommandText = cmdStr
+            sqlCmd.Parameters.AddRange(params)
             sqlCmd.Connection = sqlCon
             sqlData = sqlCmd.ExecuteReader
             fieldCounts = sqlData.FieldCount
@@ -217,7 +220,7 @@ Module MySQLModule
     Public Function getNowDate() As String
         Dim nowDate As String
 
-        nowDate = Format(Year(Now()), "0000") & "-" & Format(Month(Now()), "00") & "-" & Format(Day(Now()), "00")
+        nowDate = Format(Year(Now()), "0000") & "-" & Format(Month(Now()), "00") & "-" & Format(DateAndTime.Day(Now()), "00")
         Return nowDate
     End Function
 End Module

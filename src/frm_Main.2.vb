@@ -720,6 +720,35 @@ Partial Public Class frm_Main
     End Function
 
     ''' <summary>
+    ''' Replaces every set (PK...) column of ChkItemSet by the set's parts from PKCodeSearch: each
+    ''' part's count is its ProdCount times the set's count, and row 8 holds the set code. Other
+    ''' columns stay as they are. Returns True, after PKCodeSearch's message, for a set with no parts.
+    ''' </summary>
+    Private Function setCodeParsing() As Boolean
+        Dim orderSet(,) As String = ChkItemSet
+        Dim rows As New List(Of String())
+        For i = 0 To orderSet.GetLength(1) - 1
+            If Mid(orderSet(0, i), 1, 2) = "PK" Then
+                SetPKCode = orderSet(0, i)
+                If PKCodeSearch() = True Then Return True
+                For p = 0 To ChkItemSet.GetLength(1) - 1
+                    rows.Add({ChkItemSet(0, p), ChkItemSet(1, p), ChkItemSet(2, p) * orderSet(2, i), ChkItemSet(3, p), ChkItemSet(4, p), Nothing, Nothing, Nothing, SetPKCode})
+                Next
+                setCodeUse = True
+            Else
+                rows.Add(Enumerable.Range(0, orderSet.GetLength(0)).Select(Function(r) orderSet(r, i)).ToArray())
+            End If
+        Next
+        ChkItemSet = New String(10, rows.Count - 1) {}
+        For i = 0 To rows.Count - 1
+            For j = 0 To rows(i).Length - 1
+                ChkItemSet(j, i) = rows(i)(j)
+            Next
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
     ''' Every order row must carry the same set code in column 0. The first row sets it, and any
     ''' other value rejects the order. Column 5 of each row goes into an Integer array, so it must
     ''' be numeric.
@@ -781,7 +810,7 @@ Partial Public Class frm_Main
         Dim timeVal As String = Format(Now, "yyyy") + "-" + Format(Now, "MM") + "-" + Format(Now, "dd")
         '''등록할 날짜를 조회한다.
 
-        If ckbAPIUse.Checked = True Then
+        If ckbAPIUse.Checked = True Or rdbMass.Checked = True Then
 
             If rdbMass.Checked = True Then
                 If apiMassSave() = True Then

@@ -68,6 +68,53 @@ Partial Public Class frm_Main
         Return True
     End Function
 
+    ''' <summary>
+    ''' Adds the product of one packed serial to the list that comSearchOut also fills: ChkItemSet
+    ''' in state mode, packItemSet otherwise. The ProdCode is the serial's model, type and colour
+    ''' characters; all ItemCodes of it are joined with "/" and the shortest name is kept. A serial
+    ''' with the code and the shots (chkItem(3), chkItem(4)) of a column already there adds 1 to its
+    ''' count and its serial to row 5. Returns False, after a message, when the ProdCode has no row.
+    ''' </summary>
+    Private Function prodListSet(prodMain As String, subDiv As String, serialData As String) As Boolean
+        Dim ProductCode As String = Nothing
+        Dim ProductName As String = Nothing
+        Dim prodCode As String = prodMain & subDiv & Mid(serialData, colorPosition, 1)
+
+        DBCmd = "SELECT ItemCode,ItemName FROM " & applyPlistDB & " WHERE ProdCode = @prodCode"
+        If DBQueryReader(DBCmd, New MySqlParameter("@prodCode", prodCode)) = 0 Then
+            MsgBox("제품 목록에 없는 제품입니다. (" & serialData & ")", MsgBoxStyle.Exclamation)
+            Return False
+        End If
+        For i = 0 To sqlDataQuery.Length - 1 Step 2
+            If ProductCode = Nothing Then ProductCode = sqlDataQuery(i) Else ProductCode = ProductCode & "/" & sqlDataQuery(i)
+            If ProductName = Nothing OrElse ProductName.Length > sqlDataQuery(i + 1).ToString.Length Then ProductName = sqlDataQuery(i + 1)
+        Next
+
+        Dim itemSet(,) As String = If(rdbState.Checked, ChkItemSet, packItemSet)
+        Dim col As Integer = 0
+        If itemSet(0, 0) = Nothing Then
+            ReDim itemSet(8, 0)
+        Else
+            For col = 0 To itemSet.GetLength(1) - 1
+                If itemSet(0, col) = ProductCode And itemSet(3, col) = chkItem(3) And itemSet(4, col) = chkItem(4) Then
+                    itemSet(2, col) = itemSet(2, col) + 1
+                    itemSet(5, col) = itemSet(5, col) & "/" & serialData
+                    Return True
+                End If
+            Next
+            ReDim Preserve itemSet(8, col)
+        End If
+        itemSet(0, col) = ProductCode
+        itemSet(1, col) = ProductName
+        itemSet(2, col) = 1
+        itemSet(3, col) = chkItem(3)
+        itemSet(4, col) = chkItem(4)
+        itemSet(5, col) = serialData
+        itemSet(8, col) = 0
+        If rdbState.Checked Then ChkItemSet = itemSet Else packItemSet = itemSet
+        Return True
+    End Function
+
     Private Function singleCartShot(serialData As String) As String
         Dim singleShotMatch As String
         ' serialSearch assigns TDUseCompare only for products other than 1, 2 and 4. For those

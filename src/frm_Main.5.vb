@@ -172,7 +172,7 @@ Partial Public Class frm_Main
             If mapStateOK And mapPackOk Then
                 ' True means slip and packing do not match. Only the packing flag is dropped, so
                 ' the next 12-character scan retries against the same slip.
-                If statePackCompare() Then
+                If Not rdbStateInv.Checked AndAlso statePackCompare() Then
                     mapPackOk = False
                     Return False
                 Else
@@ -517,9 +517,8 @@ loopChkFail:
 
             'Insert 값 체크
             Dim setCode As String = ProdSelect(0) & "/" & cnt + 1                    'Set Code
-            ' Keeps the text before the first space, which has the same space requirement as in
-            ' mesDBOrderReg.
-            Dim preparedDate As String = Mid(ProdSelect(1), 1, InStr(ProdSelect(1), " ") - 1) '날짜만
+            ' Keeps the text before the first space, or the whole text where it has none.
+            Dim preparedDate As String = Mid(ProdSelect(1), 1, InStr(ProdSelect(1) & " ", " ") - 1) '날짜만
             Dim nowToday As String = Format(Now, "yyyy") & "-" & Format(Now, "MM") & "-" & Format(Now, "dd") 'Release Date
 
             For i As Integer = 0 To datas.GetLength(1) - 1                          '데이터 Insert 진행(DB)
@@ -546,7 +545,7 @@ loopChkFail:
                                                          , release_state
                                                          ) 
                                                    VALUE ( Now() , '" & sqlText(setCode) & "', '" & sqlText(preparedDate) & "', '" & sqlText(ProdSelect(2)) & "', '" & sqlText(ProdSelect(3)) & "', '" & sqlText(ProdSelect(4)) & "', '" & sqlText(ProdSelect(5)) & "', '" & sqlText(ProdSelect(5)) & "', '" & sqlText(ProdSelect(6)) & "', '" & sqlText(ProdSelect(7)) & "', '" & sqlText(ProdSelect(8)) & "', '" & nowToday & "', '" & sqlText(datas(0, i)) & "', '" & sqlText(datas(1, i)) & "', '" & sqlText(datas(2, i)) & "', '" & sqlText(datas(3, i)) & "', '" & sqlText(datas(4, i)) & "', '" & sqlText(datas(6, 0)) & "', '" & sqlText(datas(7, 0)) & "', '" & sqlText(datas(5, i)) & "', 'release')"
-                If DBCommand(DBCmd) = False Then                              'DB 데이터 통신 이상시 종료
+                If ckbAPIUse.Checked AndAlso DBCommand(DBCmd) = False Then                              'DB 데이터 통신 이상시 종료
                     MsgBox("전표 데이터 등록 도중 오류가 발생하였습니다.", MsgBoxStyle.Exclamation)
                     Return False
                 End If
@@ -556,6 +555,13 @@ loopChkFail:
                     If ser = String.Empty Then ser = datas(5, i) Else ser = ser & "/" & datas(5, i)
                 End If
             Next
+
+            ' Without the MES the slip's own rows, one per set, each take one set's shipment.
+            If ckbAPIUse.Checked = False Then
+                DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = @day, Invoice_Number = @inv, Packing_Code = @pack, Serial_Number = @ser, release_state = 'release' WHERE Order_Code = @code AND release_state IS NULL LIMIT 1"
+                If DBCommand(DBCmd, New MySqlParameter("@day", nowToday), New MySqlParameter("@inv", datas(6, 0)), New MySqlParameter("@pack", datas(7, 0)), New MySqlParameter("@ser", ser), New MySqlParameter("@code", ProdSelect(0))) = False Then Return True
+                Continue For
+            End If
 
             'json식 구현
             jsonText = "{""expectedOutCount"": 1,""serialNumber"":""" & ser & """,""invoiceNumber"":""" & datas(6, 0) & """}"
@@ -702,13 +708,6 @@ loopChkFail:
         Next
 
         Return False
-    End Function
-
-    'MySQL 문자열 값 이스케이프
-    Private Function sqlText(ByVal value As String) As String
-        ' Backslashes are doubled for MySQL string literals, then single quotes are doubled.
-        ' Example: O'N\x becomes O''N\\x.
-        Return Replace(Replace(value, "\", "\\"), "'", "''")
     End Function
 
 End Class

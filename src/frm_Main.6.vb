@@ -311,6 +311,7 @@ Partial Public Class frm_Main
                 ' disables it.
                 ckbAPIUse.Checked = True
                 ckbAPIUse.Enabled = True
+                ckbPostgre.Enabled = True
                 lbAPIUse.Text = "ON"
                 btnLogin.Text = "LogOut"
             Else
@@ -320,6 +321,8 @@ Partial Public Class frm_Main
             loginState = False
             ckbAPIUse.Checked = False
             ckbAPIUse.Enabled = False
+            ckbPostgre.Checked = False
+            ckbPostgre.Enabled = False
             lbAPIUse.Text = "OFF"
             btnLogin.Text = "Login"
         End If

@@ -4,7 +4,7 @@ Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
 Module mesAPIMoudule
-    Private apiURL As String = "http://203.0.113.10:3030/"
+    Private apiURL As String = If(Environment.GetEnvironmentVariable("MES_API_URL"), "http://203.0.113.10:3030/")
     Private loginIDAPI As String = "userid"
     Private loginPWAPI As String = "password"
     Public userAccess As String

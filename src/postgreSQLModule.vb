@@ -4,7 +4,7 @@ Imports Npgsql
 ''' This module uses its own connection and command, separate from the MySQL module.
 ''' </summary>
 Module postgreSQLModule
-    Dim pgSqlCon As New NpgsqlConnection("Host=pg-server.example;Username=YOUR_USERNAME;Password=YOUR_PASSWORD;Database=mes-taltetec")
+    Dim pgSqlCon As New NpgsqlConnection("Host=" & If(Environment.GetEnvironmentVariable("PG_HOST"), "pg-server.example") & ";Username=YOUR_USERNAME;Password=YOUR_PASSWORD;Database=mes-taltetec")
     Dim sqlCmd As New NpgsqlCommand()
     Dim sqlData As NpgsqlDataReader
 
