@@ -96,6 +96,7 @@ Partial Public Class frm_Main
             ' slip.
             If codeData.Length = 12 Then
                 packFullCount = 0
+                ReDim packItemSet(0, 0)
                 If rdbStateInv.Checked Then
                     MsgBox("해당 기능은 제품 패킹 번호를 필요로 하지 않습니다.", MsgBoxStyle.Exclamation)
                     Return False

@@ -4,7 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 bash services.sh
-dotnet build tests -v q -nologo >/dev/null
+dotnet build tests -v q -nologo
 export MYSQL_HOST=127.0.0.1 PG_HOST=127.0.0.1 MES_API_URL=http://127.0.0.1:3030/ LANG=ko_KR.UTF-8 MONO_IOMAP=all
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net462/xunit.console.exe"
