@@ -736,7 +736,11 @@ Partial Public Class frm_Main
                 Next
                 setCodeUse = True
             Else
-                rows.Add(Enumerable.Range(0, orderSet.GetLength(0)).Select(Function(r) orderSet(r, i)).ToArray())
+                Dim row(orderSet.GetLength(0) - 1) As String
+                For r = 0 To row.Length - 1
+                    row(r) = orderSet(r, i)
+                Next
+                rows.Add(row)
             End If
         Next
         ChkItemSet = New String(10, rows.Count - 1) {}
