@@ -113,6 +113,26 @@ Public Class Harness
         Pump(50)
     End Sub
 
+    ''' <summary>Presses Login and answers loginForm with the pair; a refused pair is cancelled.</summary>
+    Public Sub Login(userId As String, password As String)
+        DialogAction = Sub(f)
+                           Member(Of TextBox)(f, "txbUserID").Text = userId
+                           Member(Of TextBox)(f, "txbUserPW").Text = password
+                           Invoke(f, "OK_Click", f, EventArgs.Empty)
+                           If f.DialogResult = DialogResult.None Then Invoke(f, "Cancel_Click", f, EventArgs.Empty)
+                       End Sub
+        Press("btnLogin_Click")
+        ' Mono does not end a second modal run of the same instance, so each login gets its own.
+        CallByName(myForms, "loginForm", CallType.Set, New Object() {Nothing})
+    End Sub
+
+    ''' <summary>Logs in as a MES user that this call creates.</summary>
+    Public Sub LoginToMes()
+        Dim user = Harness.NewCode("packer", 12)
+        AddMesUser(user, "pw-" & user)
+        Login(user, "pw-" & user)
+    End Sub
+
     ''' <summary>The texts of the rows that a list panel shows, one array of cells a row.</summary>
     Public Function Rows(panel As String, prefixes As String()) As List(Of String())
         Dim p = Ctl(Of Panel)(panel)
