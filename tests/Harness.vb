@@ -153,15 +153,7 @@ Public Class Harness
     End Sub
 
     Public Shared Sub MySql(sql As String, ParamArray values() As Object)
-        Using con As New MySqlConnection("Server=" & Environment.GetEnvironmentVariable("MYSQL_HOST") & ";user=root;password=YOUR_PASSWORD;")
-            con.Open()
-            Using cmd As New MySqlCommand(sql, con)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        MySqlRows(sql, values)
     End Sub
 
     ''' <summary>The rows of a MySQL query, every value as text ("" for NULL).</summary>
