@@ -23,8 +23,7 @@ Public Class Harness
     Private Shared ReadOnly appAssembly As Assembly = GetType(frm_Main).Assembly
     Private Shared ReadOnly myForms As Object = appAssembly.GetType("State_Comparision_Ver_1._0._0.My.MyProject").
         GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-    Public Shared ReadOnly Unique As String = Now.ToString("HHmmss") & New Random().Next(100, 999)
-    Private Shared counter As Integer
+    Private Shared ReadOnly random As New Random()
 
     Public Sub New()
         AddHandler boxCloser.Tick, AddressOf CloseBoxes
@@ -37,11 +36,17 @@ Public Class Harness
         Pump(200)
     End Sub
 
-    ''' <summary>A code that no other test uses: prefix, then digits up to the given length.</summary>
-    Public Shared Function NewCode(prefix As String, length As Integer) As String
-        counter += 1
-        Dim digits = Unique & counter.ToString("000")
-        Return prefix & digits.Substring(digits.Length - (length - prefix.Length))
+    ''' <summary>
+    ''' A code that no other test or run uses: the prefix, then random letters and digits (or digits
+    ''' only) up to the given length.
+    ''' </summary>
+    Public Shared Function NewCode(prefix As String, length As Integer, Optional digitsOnly As Boolean = False) As String
+        Dim chars = If(digitsOnly, "0123456789", "0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ")
+        Dim code = prefix
+        Do While code.Length < length
+            code &= chars(random.Next(chars.Length))
+        Loop
+        Return code
     End Function
 
     Private Sub CloseBoxes(sender As Object, e As EventArgs)

@@ -28,16 +28,16 @@ Public Class MassTests
         Dim pk = NewSets("K", packings, serials)
         Dim slip = Harness.NewCode("E040221", 13)
         AddOrder(slip, Nothing, New Object() {pk, "선물 세트", 1, 0, 0}, New Object() {pk, "선물 세트", 1, 0, 0})
-        Dim labels = {Harness.NewCode("7", 12), Harness.NewCode("7", 12)}
+        Dim labels = {Harness.NewCode("7", 12, True), Harness.NewCode("7", 12, True)}
         Using h As New Harness()
             ShipTwoSets(h, slip, packings, labels)
             Assert.Empty(h.Messages)
             Assert.Equal("등록완료", h.Text("txbStateRead"))
             Assert.Equal({"2", "2", "0"}, {h.Text("txbRequest"), h.Text("txbWork"), h.Text("txbLeftOver")})
             Assert.NotEqual("00:00:00", h.Text("lbTimeEnd"))
-            Dim rows = OrderRows(slip).OrderBy(Function(r) r(2)).ToList()
             Assert.Equal({New String() {pk, "1", labels(0), packings(0), serials(0), "release", Today()},
-                          New String() {pk, "1", labels(1), packings(1), serials(1), "release", Today()}}, rows)
+                          New String() {pk, "1", labels(1), packings(1), serials(1), "release", Today()}}.OrderBy(Function(r) r(2)),
+                         OrderRows(slip).OrderBy(Function(r) r(2)))
             h.Scan(slip)
             Assert.Equal({"이미 송장 등록이 되어있는 제품이 존재합니다."}, h.Messages)
         End Using
@@ -49,7 +49,7 @@ Public Class MassTests
         Dim pk = NewSets("L", packings, serials)
         Dim slip = MesSlip()
         Dim ids = AddMesOrder(slip, New Object() {pk, "선물 세트", 1, "registered"}, New Object() {pk, "선물 세트", 1, "registered"})
-        Dim labels = {Harness.NewCode("8", 12), Harness.NewCode("8", 12)}
+        Dim labels = {Harness.NewCode("8", 12, True), Harness.NewCode("8", 12, True)}
         Using h As New Harness()
             h.LoginToMes()
             ShipTwoSets(h, slip, packings, labels)
