@@ -163,36 +163,33 @@ Public Class Harness
 
     ''' <summary>The rows of a MySQL query, every value as text ("" for NULL).</summary>
     Public Shared Function MySqlRows(sql As String, ParamArray values() As Object) As List(Of String())
-        Using con As New MySqlConnection("Server=" & Environment.GetEnvironmentVariable("MYSQL_HOST") & ";user=root;password=YOUR_PASSWORD;")
-            con.Open()
-            Using cmd As New MySqlCommand(sql, con)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Return ReadRows(cmd.ExecuteReader())
-            End Using
-        End Using
+        Return Rows(New MySqlConnection("Server=" & Environment.GetEnvironmentVariable("MYSQL_HOST") & ";user=root;password=YOUR_PASSWORD;"), sql, values)
     End Function
 
     Public Shared Function PgRows(sql As String, ParamArray values() As Object) As List(Of String())
-        Using con As New NpgsqlConnection("Host=" & Environment.GetEnvironmentVariable("PG_HOST") & ";Username=YOUR_USERNAME;Password=YOUR_PASSWORD;Database=mes-taltetec")
-            con.Open()
-            Using cmd As New NpgsqlCommand(sql, con)
-                For i = 0 To values.Length - 1
-                    cmd.Parameters.AddWithValue("p" & i, values(i))
-                Next
-                Return ReadRows(cmd.ExecuteReader())
-            End Using
-        End Using
+        Return Rows(New NpgsqlConnection("Host=" & Environment.GetEnvironmentVariable("PG_HOST") & ";Username=YOUR_USERNAME;Password=YOUR_PASSWORD;Database=mes-taltetec"), sql, values)
     End Function
 
-    Private Shared Function ReadRows(reader As Data.IDataReader) As List(Of String())
-        Dim rows As New List(Of String())
-        Using reader
-            While reader.Read()
-                rows.Add(Enumerable.Range(0, reader.FieldCount).Select(Function(i) If(reader.IsDBNull(i), "", reader.GetValue(i).ToString())).ToArray())
-            End While
+    ''' <summary>Runs sql with @p0, @p1... on a new connection and gives its rows as text.</summary>
+    Private Shared Function Rows(con As Data.Common.DbConnection, sql As String, values() As Object) As List(Of String())
+        Dim result As New List(Of String())
+        Using con
+            con.Open()
+            Using cmd = con.CreateCommand()
+                cmd.CommandText = sql
+                For i = 0 To values.Length - 1
+                    Dim param = cmd.CreateParameter()
+                    param.ParameterName = "p" & i
+                    param.Value = values(i)
+                    cmd.Parameters.Add(param)
+                Next
+                Using reader = cmd.ExecuteReader()
+                    While reader.Read()
+                        result.Add(Enumerable.Range(0, reader.FieldCount).Select(Function(c) If(reader.IsDBNull(c), "", reader.GetValue(c).ToString())).ToArray())
+                    End While
+                End Using
+            End Using
         End Using
-        Return rows
+        Return result
     End Function
 End Class
