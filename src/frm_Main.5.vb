@@ -337,8 +337,8 @@ loopChkFail:
         If ckbAPIUse.Checked Then
 
             ' This must run before mesDataReg, which builds its JSON from the apiItemSet serials
-            ' filled here.
-            apiSerialData()
+            ' filled here. 전표+송장 compares no packing, so it has no serials and sends the invoice alone.
+            If Not rdbStateInv.Checked Then apiSerialData()
 
             '1) DB 전표 번호로 세트 코드로 순서대로 API DB에 등록
             'Updated 2020-03-27

@@ -87,7 +87,7 @@ Public Class MesTests
     <Fact>
     Public Sub InvoiceOnlyMappingPutsTheInvoice()
         Dim slip = MesSlip()
-        Dim ids = AddMesOrder(slip, New Object() {"IT-J", "수분 젤", 1, "registered"})
+        Dim ids = AddMesOrder(slip, New Object() {"IT-J", "수분 젤", 3, "registered"}, New Object() {Mask5, "마스크 5매", 1, "registered"})
         Using h As New Harness()
             h.LoginToMes()
             h.Ctl(Of RadioButton)("rdbMap").Checked = True
@@ -95,7 +95,10 @@ Public Class MesTests
             h.Scan(slip)
             h.Scan("512300000009")
             Assert.Empty(h.Messages)
-            Assert.Equal({"released", "1", "", "512300000009"}, Outflow(ids(0)))
+            Assert.Equal({"released", "3", "", "512300000009"}, Outflow(ids(0)))
+            Assert.Equal({"released", "1", "", "512300000009"}, Outflow(ids(1)))
+            Assert.Equal({New String() {Mask5, "1", "512300000009", "N/A", "", "release", Today()},
+                          New String() {"IT-J", "3", "512300000009", "N/A", "", "release", Today()}}, OrderRows(slip))
         End Using
     End Sub
 
