@@ -13,8 +13,8 @@ if [ ${#need[@]} -gt 0 ]; then
 fi
 
 service mariadb start >/dev/null
-mysql -uroot -e "ALTER USER root@localhost IDENTIFIED VIA unix_socket OR mysql_native_password USING PASSWORD('YOUR_PASSWORD')"
-mysql -uroot < src/schema/mysql.sql
+mysql -uroot -hlocalhost -e "ALTER USER root@localhost IDENTIFIED VIA unix_socket OR mysql_native_password USING PASSWORD('YOUR_PASSWORD')"
+mysql -uroot -hlocalhost < src/schema/mysql.sql
 
 service postgresql start >/dev/null
 su postgres -c "psql -qtc \"SELECT 1 FROM pg_roles WHERE rolname = 'YOUR_USERNAME'\"" | grep -q 1 ||
