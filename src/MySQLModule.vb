@@ -89,16 +89,17 @@ Module MySQLModule
     ''' <summary>
     ''' Unlike DBCommand, this function never closes the connection.
     ''' </summary>
-    Public Function DBQueryScalar(ByVal cmdStr As String) As String
+    Public Function DBQueryScalar(ByVal cmdStr As String, ParamArray params() As MySqlParameter) As String
         Dim tmpValue As Object
 
         Try
             Database_Use()
             sqlCmd.CommandText = cmdStr
+            sqlCmd.Parameters.AddRange(params)
             sqlCmd.Connection = sqlCon
             tmpValue = sqlCmd.ExecuteScalar
-            ' NULL and empty results both come back as an empty string.
-            If (System.DBNull.Value.Equals(tmpValue) Or tmpValue.Equals(String.Empty)) Then tmpValue = ""
+            ' No row, NULL and empty results all come back as an empty string.
+            If (tmpValue Is Nothing OrElse System.DBNull.Value.Equals(tmpValue) OrElse tmpValue.Equals(String.Empty)) Then tmpValue = ""
 
             Return tmpValue
         Catch ex As Exception
@@ -138,8 +139,8 @@ Module MySQLModule
 
                 For i = 0 To fieldCounts - 1
                     fieldType = sqlData.GetDataTypeName(i)
-                    ' This makes callers get a DateTime for DATE columns.
-                    If fieldType = "DATE" Then
+                    ' This makes callers get a DateTime for DATE columns; a NULL date is stored as "0" below.
+                    If fieldType = "DATE" AndAlso Not sqlData.IsDBNull(i) Then
                         fieldData = sqlData.GetDateTime(i)
                     Else
                         fieldData = sqlData.GetValue(i)
@@ -190,7 +191,7 @@ Module MySQLModule
 
                 For i = 0 To fieldCounts - 1
                     fieldType = sqlData.GetDataTypeName(i)
-                    If fieldType = "DATE" Then
+                    If fieldType = "DATE" AndAlso Not sqlData.IsDBNull(i) Then
                         fieldData = sqlData.GetDateTime(i)
                     Else
                         fieldData = sqlData.GetValue(i)

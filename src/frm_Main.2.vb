@@ -98,6 +98,11 @@ Partial Public Class frm_Main
             If InputCnt = 0 And ckbBarcode.Checked = True Then
 
                 If Not txbStateRead.Text = String.Empty Then
+                    ' A click clears the previous code, so that the next scan is not appended to it.
+                    If TypeOf e Is MouseEventArgs Then
+                        txbStateRead.Clear()
+                        Return
+                    End If
                     Dim SearchTitle As String = txbStateRead.Text
                     ' Mid(s, Len(s), 1) keeps only the last character, so the previous code is
                     ' replaced by the first character of the new scan: "ORD123" followed by "E"
@@ -581,10 +586,12 @@ Partial Public Class frm_Main
                 If Mid(codeData, 1, 7) = firstState(0) Or _
                     Mid(codeData, 1, 3) = firstState(1) Then
 
-                    ' A new state scan restarts the shipment: the running count and the collected
-                    ' packs are dropped before any lookup.
+                    ' A new state scan restarts the shipment: the running count, the work count, the
+                    ' accepted pack and the collected packs are dropped before any lookup.
                     setCodeUse = False
                     stateFullCount = 0
+                    WorkCount = 0
+                    packSuccess = False
                     mapping_list.Clear()
 
                     If ckbAPIUse.Checked = True Then
@@ -658,6 +665,9 @@ Partial Public Class frm_Main
                 If statePackmsCompare() = True Then
                     Return False
                 Else
+                    ' The accepted packing code joins column 5, where SerialCheck finds it when it is
+                    ' scanned again as a packing or as a label.
+                    ChkItemSet(5, 0) &= "/" & txbMsPacking.Text
                     fullSuccess = True
                 End If
             End If

@@ -14,8 +14,10 @@ Partial Public Class frm_Main
         ' Reset for every packed column so a match from the previous column does not carry over.
         Dim pakable As Boolean
         ' Returns True when the packed list does not match the expected list, False when it does.
-        ' Each packed column must find an expected column with the same code and equal rows 2, 3
-        ' and 4. The first packed column that finds none is marked red and ends the check.
+        ' Each packed column must find an expected column, not yet taken by another packed column,
+        ' with the same code and equal rows 2, 3 and 4. The first packed column that finds none is
+        ' marked red and ends the check.
+        Dim taken(ChkItemSet.GetLength(1) - 1) As Boolean
         If ChkItemSet.GetLength(1) = packItemSet.GetLength(1) Then
             For packCnt = 0 To packItemSet.GetLength(1) - 1
                 pakable = False
@@ -36,7 +38,7 @@ Partial Public Class frm_Main
                             Rin = Microsoft.VisualBasic.Mid(Rin, InStr(Rin, "/") + 1, Rin.Length)
                         End If
 
-                        If tmpProdCode = ChkItemSet(0, chkCnt) Then
+                        If tmpProdCode = ChkItemSet(0, chkCnt) And Not taken(chkCnt) Then
                             If ChkItemSet(2, chkCnt) = packItemSet(2, packCnt) Then
                                 If ChkItemSet(3, chkCnt) = packItemSet(3, packCnt) Then
                                     If ChkItemSet(4, chkCnt) = packItemSet(4, packCnt) Then
@@ -47,12 +49,13 @@ Partial Public Class frm_Main
                                         If ChkItemSet(5, chkCnt) = String.Empty Then
                                             ChkItemSet(5, chkCnt) = packItemSet(5, packCnt)
                                         Else
-                                            ' One expected column can absorb several packed
-                                            ' columns. Its row 5 then collects all their codes
-                                            ' joined by "/".
+                                            ' Each pack of the shipment matches the expected
+                                            ' column again. Its row 5 then collects all their
+                                            ' codes joined by "/".
                                             ChkItemSet(5, chkCnt) &= "/" & packItemSet(5, packCnt)
                                         End If
                                         pakable = True
+                                        taken(chkCnt) = True
                                         ' This leaves only the segment loop. The check on pakable
                                         ' below also leaves the loop over expected columns, so
                                         ' each packed column is matched at most once.
@@ -347,7 +350,7 @@ Partial Public Class frm_Main
                                 ChkItemSet(1, i) = itemParse.SelectToken(apiCommand(7)).ToString 'Item Name
                             Else
                                 MsgBox("등록 데이터 중 제품이 등록되어 있지 않는 항목이 존재합니다.", MsgBoxStyle.Exclamation)
-                                Return False
+                                Return True
                             End If
 
 
@@ -395,7 +398,8 @@ Partial Public Class frm_Main
                         & Mid(mesTempDate, 3, 2) & "-" _
                         & Mid(mesTempDate, 5, 2)
 
-                    mesDate = Convert.ToDateTime(mesTempDate)
+                    ' A date that does not exist, such as month 13, is rejected like any other form.
+                    If Not Date.TryParse(mesTempDate, mesDate) Then Return True
 
                     Return False
                 End If

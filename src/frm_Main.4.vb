@@ -17,8 +17,10 @@ Partial Public Class frm_Main
         ' a set whose face and eye cartridge counts are looked up together.
         If Diff_prodMain = 1 Or Diff_prodMain = 2 Or Diff_prodMain = 4 Then
             If Diff_subDiv = 0 Then
-                DBCmd = "SELECT Ct_Max_ShotCnt from " & applyCartDB & " where Product_SN = (SELECT FaceCart_SN FROM " & applyProdDB & " WHERE Product_SN = '" & EscapeSql(serialData) & "') OR Product_SN = (SELECT EyeCart_SN FROM " & applyProdDB & " WHERE Product_SN = '" & EscapeSql(serialData) & "')"
-                If DBQueryReader(DBCmd) Then
+                ' One row holds the face cartridge's count, then the eye cartridge's, even where both
+                ' are the same cartridge.
+                DBCmd = "SELECT fc.Ct_Max_ShotCnt, ec.Ct_Max_ShotCnt FROM " & applyProdDB & " AS pd JOIN " & applyCartDB & " AS fc ON fc.Product_SN = pd.FaceCart_SN JOIN " & applyCartDB & " AS ec ON ec.Product_SN = pd.EyeCart_SN WHERE pd.Product_SN = @serial"
+                If DBQueryReader(DBCmd, New MySqlParameter("@serial", serialData)) Then
                     chkItem(3) = sqlDataQuery(0)
                     chkItem(4) = sqlDataQuery(1)
                 Else
@@ -26,6 +28,8 @@ Partial Public Class frm_Main
                     Return False
                 End If
             Else
+                ' A single cartridge of these products has its own shot count.
+                TDUseCompare = True
                 singleShotMatch = singleCartShot(serialData)
                 If singleShotMatch = "FAIL" Then Return False
                 ' Subtypes 1 and 3 put the count in chkItem(3) and subtype 2 puts it in
@@ -117,14 +121,14 @@ Partial Public Class frm_Main
 
     Private Function singleCartShot(serialData As String) As String
         Dim singleShotMatch As String
-        ' serialSearch assigns TDUseCompare only for products other than 1, 2 and 4. For those
-        ' three it holds whatever value was set before.
+        ' serialSearch sets TDUseCompare before every call: True for the single cartridges of
+        ' products 1, 2 and 4 and for product 3.
         If TDUseCompare = True Then
             DBCmd = "SELECT Ct_Max_ShotCnt FROM " & applyCartDB & " WHERE Product_SN = '" & EscapeSql(serialData) & "'"
             singleShotMatch = DBQueryScalar(DBCmd)
-            ' DBQueryScalar signals failure with the text "False". This function passes on its own
-            ' "FAIL" sentinel instead.
-            If singleShotMatch = "False" Then
+            ' DBQueryScalar signals failure with the text "False", and a cartridge with no count
+            ' with an empty one. This function passes on its own "FAIL" sentinel instead.
+            If singleShotMatch = "False" Or singleShotMatch = String.Empty Then
                 MsgBox("단일 제품의 샷 수를 알 수 없습니다.", MsgBoxStyle.Exclamation)
                 Return "FAIL"
             Else
@@ -454,7 +458,8 @@ Partial Public Class frm_Main
     End Sub
 
     Private Function releaseDataCompare(DataCode As String) As Boolean
-        If DBQueryScalar(DBCmd) = 0 Then
+        DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Order_Code = @code AND release_state = 'release'"
+        If DBQueryScalar(DBCmd, New MySqlParameter("@code", DataCode)) = 0 Then
             MsgBox("데이터가 존재하지 않습니다. 데이터를 확인하여 주십시오.", MsgBoxStyle.Exclamation)
             Return True
         End If
@@ -580,7 +585,8 @@ Partial Public Class frm_Main
             Return
         End If
 
-        Dim indexVal As Integer = (pnProdInfo.Controls.Count - 6) / 6
+        ' A list built with ModifyListSwitch has four boxes a row and no buttons.
+        Dim indexVal As Integer = (pnProdInfo.Controls.Count - 6) / If(ModifyListSwitch, 4, 6)
         ModifySwitch = Not ModifySwitch
         ' Editing unlocks count, face and eye (columns 1 to 3); the item name stays read-only.
         If ModifySwitch Then
@@ -588,14 +594,14 @@ Partial Public Class frm_Main
                 txbArrayList(i, 1).ReadOnly = False
                 txbArrayList(i, 2).ReadOnly = False
                 txbArrayList(i, 3).ReadOnly = False
-                pnProdInfo.Controls(txbSetName(4) & i).Enabled = True
+                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(4) & i).Enabled = True
             Next
         Else
             For i = indexVal - 1 To 0 Step -1
                 txbArrayList(i, 1).ReadOnly = True
                 txbArrayList(i, 2).ReadOnly = True
                 txbArrayList(i, 3).ReadOnly = True
-                pnProdInfo.Controls(txbSetName(4) & i).Enabled = False
+                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(4) & i).Enabled = False
             Next
             ' Leaving modify mode while ModifyListSwitch is set rebuilds the list from ChkItemSet.
             If ModifyListSwitch Then

@@ -310,8 +310,8 @@ Partial Public Class frm_Main
                     Next
 loopChkFail:
                     ' Runs for every row, skipped or not, so the serial slot always starts as
-                    ' Nothing.
-                    ChkItemSet(10, i) = Nothing             'serial code 사전 초기화.
+                    ' Nothing. The state-mode array has no serial slot.
+                    If Not rdbState.Checked Then ChkItemSet(10, i) = Nothing             'serial code 사전 초기화.
                 Next
 
                 Return True
@@ -548,7 +548,7 @@ loopChkFail:
                                                    VALUE ( Now() , '" & sqlText(setCode) & "', '" & sqlText(preparedDate) & "', '" & sqlText(ProdSelect(2)) & "', '" & sqlText(ProdSelect(3)) & "', '" & sqlText(ProdSelect(4)) & "', '" & sqlText(ProdSelect(5)) & "', '" & sqlText(ProdSelect(5)) & "', '" & sqlText(ProdSelect(6)) & "', '" & sqlText(ProdSelect(7)) & "', '" & sqlText(ProdSelect(8)) & "', '" & nowToday & "', '" & sqlText(datas(0, i)) & "', '" & sqlText(datas(1, i)) & "', '" & sqlText(datas(2, i)) & "', '" & sqlText(datas(3, i)) & "', '" & sqlText(datas(4, i)) & "', '" & sqlText(datas(6, 0)) & "', '" & sqlText(datas(7, 0)) & "', '" & sqlText(datas(5, i)) & "', 'release')"
                 If ckbAPIUse.Checked AndAlso DBCommand(DBCmd) = False Then                              'DB 데이터 통신 이상시 종료
                     MsgBox("전표 데이터 등록 도중 오류가 발생하였습니다.", MsgBoxStyle.Exclamation)
-                    Return False
+                    Return True
                 End If
 
                 ' Empty serials are skipped. Example: "S1", "", "S2" becomes "S1/S2".
@@ -623,7 +623,7 @@ loopChkFail:
                 Next
             End If
         End If
-        Return True
+        Return False
     End Function
 
     ''' <summary>

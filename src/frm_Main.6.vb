@@ -123,10 +123,11 @@ Partial Public Class frm_Main
 
     ''' <summary>
     ''' Returns True on mismatch. The checks run in order: same number of rows, same total quantity,
-    ''' then each packed row must match one order row on item code and fields 2, 3 and 4. Only the
-    ''' first unmatched packed row is marked before returning.
+    ''' then each packed row must match one order row, not yet matched, on item code and fields 2, 3
+    ''' and 4. Only the first unmatched packed row is marked before returning.
     ''' </summary>
     Private Function statePackCompare() As Boolean
+        Dim taken(ChkItemSet.GetLength(1) - 1) As Boolean
         If (ChkItemSet.GetLength(1) = packItemSet.GetLength(1)) Then
             If (stateFullCount = packFullCount) Then '주문서 대한 총 개수와 포장번호에 따른 총 개수가 일치하는 경우
                 For i As Integer = 0 To packItemSet.GetLength(1) - 1 'i는 포장번호에 대한 루프
@@ -149,15 +150,17 @@ Partial Public Class frm_Main
                                 cutData = Mid(cutData, InStr(cutData, "/") + 1, cutData.Length)
                             End If
 
-                            If (chkMid = ChkItemSet(0, k)) Then
+                            If (chkMid = ChkItemSet(0, k) And Not taken(k)) Then
                                 If (ChkItemSet(2, k) = packItemSet(2, i)) Then
                                     If (ChkItemSet(3, k) = packItemSet(3, i)) Then
                                         If (ChkItemSet(4, k) = packItemSet(4, i)) Then
                                             ' A match copies the packed row's field 8 and serial
                                             ' (field 5) into the order row, and dbSave later
-                                            ' writes field 10 as Serial_Number.
+                                            ' writes field 10 as Serial_Number. Each order row
+                                            ' takes one packed row.
                                             ChkItemSet(9, k) = packItemSet(8, i)
                                             ChkItemSet(10, k) = packItemSet(5, i)
+                                            taken(k) = True
                                             chkCheck = True
                                             Exit For
                                         End If
@@ -207,10 +210,10 @@ Partial Public Class frm_Main
         txbNameValue(i)
         If (i = 0) Then
             compareValue = 6
-            ' Panel 0 has six fixed controls plus six per row, and the other panels have four per
-            ' row. Example: 18 controls on panel 0 give (18 - 6) / 6 = 2 rows, and 12 on panel 1
-            ' give 3.
-            loopCount = (setPanel(i).Controls.Count - compareValue) / compareValue
+            ' Panel 0 has six fixed controls plus six per row (four where ModifyListSwitch left out
+            ' the buttons), and the other panels have four per row. Example: 18 controls on panel 0
+            ' give (18 - 6) / 6 = 2 rows, and 12 on panel 1 give 3.
+            loopCount = (setPanel(i).Controls.Count - compareValue) / If(ModifyListSwitch, 4, compareValue)
         Else
             compareValue = 4
             loopCount = setPanel(i).Controls.Count / compareValue
@@ -230,7 +233,7 @@ Partial Public Class frm_Main
         ' Each row's boxes are named prefix plus row number, so row 2 is found as txbSetName(k) &
         ' "2". Disposing a control also removes it from the panel.
         For i As Integer = txbCount - 1 To 0 Step -1
-            If (setType = 0) Then
+            If (setType = 0 And Not ModifyListSwitch) Then
                 setpanel.Controls(txbSetName(0) & i).Dispose()
                 setpanel.Controls(txbSetName(1) & i).Dispose()
                 setpanel.Controls(txbSetName(2) & i).Dispose()

@@ -83,6 +83,7 @@ Module mesAPIMoudule
             Reader = New StreamReader(dataStream)
             Dim responseFromServer As String
             responseFromServer = Reader.ReadToEnd()
+            httpResponse.Close()
 
             Return responseFromServer
         Catch ex As Exception

@@ -49,7 +49,7 @@ Module MesApiStub
                                 " os.code, os.customer_id, os.receiver_name, os.receiver_phone_number, os.receiver_zip_code, os.receiver_address," &
                                 " it.code, it.name FROM item_outflows io" &
                                 " JOIN order_details od ON od.id = io.order_detail_id JOIN order_sheets os ON os.id = od.order_sheet_id" &
-                                " JOIN items it ON it.id = od.item_id LEFT JOIN companies co ON co.id = os.partner_id" &
+                                " LEFT JOIN items it ON it.id = od.item_id LEFT JOIN companies co ON co.id = os.partner_id" &
                                 " WHERE io.created_at >= @p0 AND io.created_at < @p1 AND od.deleted_at IS NULL ORDER BY io.id",
                                 ParseDate(req.QueryString("createdAtFrom")), ParseDate(req.QueryString("createdAtTo")))
                 rows.Add(New JObject(
@@ -60,7 +60,7 @@ Module MesApiStub
                         New JProperty("code", r(6)), New JProperty("customerId", r(7)), New JProperty("receiverName", r(8)),
                         New JProperty("receiverPhoneNumber", r(9)), New JProperty("receiverZipCode", r(10)),
                         New JProperty("receiverAddress", r(11)))))),
-                    New JProperty("Item", New JObject(New JProperty("code", r(12)), New JProperty("name", r(13))))))
+                    New JProperty("Item", If(r(12) Is Nothing, Nothing, New JObject(New JProperty("code", r(12)), New JProperty("name", r(13)))))))
             Next
             Reply(ctx, 200, Success(New JObject(New JProperty("rows", rows))))
         ElseIf req.HttpMethod = "PUT" AndAlso path.StartsWith("item-outflows/id/") Then

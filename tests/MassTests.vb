@@ -13,10 +13,18 @@ Public Class MassTests
         Return pk
     End Function
 
-    Private Shared Sub ShipTwoSets(h As Harness, slip As String, packings As String(), labels As String())
+    ''' <summary>A MES slip of two outflows, each one of the sets that NewSets makes.</summary>
+    Private Shared Function NewMesSets(color As String, packings As String(), serials As String(), ByRef ids As List(Of Integer)) As String
+        Dim pk = NewSets(color, packings, serials)
+        Dim slip = MesSlip()
+        ids = AddMesOrder(slip, New Object() {pk, "선물 세트", 1, "registered"}, New Object() {pk, "선물 세트", 1, "registered"})
+        Return slip
+    End Function
+
+    Private Shared Sub ShipSets(h As Harness, slip As String, packings As String(), labels As String())
         h.Ctl(Of RadioButton)("rdbMass").Checked = True
         h.Scan(slip)
-        For i = 0 To 1
+        For i = 0 To packings.Length - 1
             h.Scan(packings(i))
             h.Scan(labels(i))
         Next
@@ -29,8 +37,12 @@ Public Class MassTests
         Dim slip = Harness.NewCode("E040221", 13)
         AddOrder(slip, Nothing, New Object() {pk, "선물 세트", 1, 0, 0}, New Object() {pk, "선물 세트", 1, 0, 0})
         Dim labels = {Harness.NewCode("7", 12, True), Harness.NewCode("7", 12, True)}
+        Dim left = Harness.NewCode("E040221", 13)
+        AddOrder(left, Nothing, New Object() {pk, "선물 세트", 1, 0, 0}, New Object() {pk, "선물 세트", 1, 0, 0})
         Using h As New Harness()
-            ShipTwoSets(h, slip, packings, labels)
+            ' A slip left after one of its two sets: the next slip starts its count again.
+            ShipSets(h, left, {packings(0)}, {Harness.NewCode("7", 12, True)})
+            ShipSets(h, slip, packings, labels)
             Assert.Empty(h.Messages)
             Assert.Equal("등록완료", h.Text("txbStateRead"))
             Assert.Equal({"2", "2", "0"}, {h.Text("txbRequest"), h.Text("txbWork"), h.Text("txbLeftOver")})
@@ -45,19 +57,37 @@ Public Class MassTests
 
     <Fact>
     Public Sub TwoSetsThroughTheMesPutEachOutflow()
-        Dim packings(1) As String, serials(1) As String
-        Dim pk = NewSets("L", packings, serials)
-        Dim slip = MesSlip()
-        Dim ids = AddMesOrder(slip, New Object() {pk, "선물 세트", 1, "registered"}, New Object() {pk, "선물 세트", 1, "registered"})
+        Dim packings(1) As String, serials(1) As String, ids As List(Of Integer) = Nothing
+        Dim slip = NewMesSets("L", packings, serials, ids)
         Dim labels = {Harness.NewCode("8", 12, True), Harness.NewCode("8", 12, True)}
         Using h As New Harness()
             h.LoginToMes()
-            ShipTwoSets(h, slip, packings, labels)
+            ShipSets(h, slip, packings, labels)
             Assert.Empty(h.Messages)
             Assert.Equal({"released", "1", serials(0), labels(0)}, Outflow(ids(0)))
             Assert.Equal({"released", "1", serials(1), labels(1)}, Outflow(ids(1)))
             Assert.Equal({New String() {Mask5, "2", labels(1), packings(1), "", "release", Today()},
                           New String() {"SET-L", "1", labels(1), packings(1), serials(1), "release", Today()}}, OrderRows(slip & "/2"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FailedInsertThroughTheMesEndsInFailureAndPutsNothing()
+        Dim packings(1) As String, serials(1) As String, ids As List(Of Integer) = Nothing
+        Dim slip = NewMesSets("N", packings, serials, ids)
+        Using h As New Harness()
+            h.LoginToMes()
+            ShipSets(h, slip, {packings(0)}, {Harness.NewCode("8", 12, True)})
+            h.Scan(packings(1))
+            Harness.MySql("CREATE TRIGGER telranorOrderDB.refuse_insert BEFORE INSERT ON " & OrderTbl & " FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'refused'")
+            Try
+                h.Scan(Harness.NewCode("8", 12, True))
+            Finally
+                Harness.MySql("DROP TRIGGER telranorOrderDB.refuse_insert")
+            End Try
+            Assert.Equal("전표 데이터 등록 도중 오류가 발생하였습니다.", h.Messages.Last())
+            Assert.Equal("등록실패", h.Text("txbStateRead"))
+            Assert.Equal("registered", Outflow(ids(0))(0))
         End Using
     End Sub
 
@@ -78,8 +108,9 @@ Public Class MassTests
             h.Scan(threeMasks)
             h.Scan(packings(0))
             h.Scan("123")
+            h.Scan(packings(0))
             Assert.Equal({"서로 다른 세트 코드가 존재합니다. 확인하여 주십시오.", "맞지 않는 제품이 포장되어 있습니다. 확인하여 주십시오.",
-                          "양식에 맞지 않는 입고번호입니다."}, h.Messages)
+                          "양식에 맞지 않는 입고번호입니다.", "중복값이 존재합니다.", "패킹 번호는 송장 번호로 사용할 수 없습니다."}, h.Messages)
             Assert.True(OrderRows(slip).All(Function(r) r(2) = ""))
         End Using
     End Sub

@@ -45,6 +45,15 @@ Public Class MesTests
                          h.Rows("pnProdInfo", {"txbProdName", "txbProdCount", "txbProdFace", "txbProdEye"}))
             h.Scan(MesSlip())
             Assert.Equal({"등록된 코드 번호가 존재하지 않습니다. 번호를 확인하여 주십시오."}, h.Messages)
+
+            ' A slip with an outflow whose product is gone, and a code whose date has month 13.
+            Dim noItem = MesSlip()
+            Dim ids = AddMesOrder(noItem, New Object() {Mask5, "마스크 5매", 1, "registered"}, New Object() {"IT-Y", "삭제된 상품", 1, "registered"})
+            Harness.PgRows("UPDATE order_details SET item_id = NULL WHERE id = (SELECT order_detail_id FROM item_outflows WHERE id = @p0) RETURNING id", ids(1))
+            h.Scan(noItem)
+            Assert.Equal(Color.Red, h.Ctl(Of TextBox)("txbStateRead").BackColor)
+            h.Scan("ORD" & Now.ToString("yy") & "1301-" & Harness.NewCode("", 7))
+            Assert.Equal({"등록 데이터 중 제품이 등록되어 있지 않는 항목이 존재합니다.", "MES 형식과 맞지 않는 코드 번호입니다."}, h.Messages.Skip(1))
         End Using
     End Sub
 

@@ -21,6 +21,12 @@ Public Class OrderCheckTests
             Assert.Equal(2, rows.Count)
             Assert.Equal({"리프팅 세트", "1", "300", "200"}, rows(0))
             Assert.Equal({"수분 젤", "2", "0", "0"}, rows(1))
+
+            Dim undated = NewOrder()
+            Harness.MySql("UPDATE " & OrderTbl & " SET `Date` = NULL WHERE Order_Code = @p0", undated)
+            h.Scan(undated)
+            Assert.Empty(h.Messages)
+            Assert.Equal({undated, "0"}, {h.Text("txbChkState"), h.Text("txbChkDate")})
         End Using
     End Sub
 
@@ -72,6 +78,13 @@ Public Class OrderCheckTests
             Harness.Pump(5000, Function() h.Text("txbChkState") <> "")
             Assert.Equal(slip, h.Text("txbChkState"))
             Assert.Equal(2, h.Rows("pnProdInfo", ProdCells).Count)
+
+            ' A click on the box, still showing the code, before the next scan.
+            Harness.Invoke(box, "OnClick", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+            Dim other = NewOrder()
+            h.Scan(other)
+            Assert.Empty(h.Messages)
+            Assert.Equal(other, h.Text("txbChkState"))
         End Using
     End Sub
 

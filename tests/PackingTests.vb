@@ -38,6 +38,22 @@ Public Class PackingTests
             h.Scan(unlinked)
             Assert.Equal("N/A", h.Text("txbChkState"))
             Assert.Single(h.Rows("pnProdInfo", {"txbProdName"}))
+
+            ' A single face cartridge (model 1, type 1) shows its own shot count; one that has no
+            ' count is refused.
+            Harness.MySql("DELETE FROM telranorTesterDB.telranorProdList WHERE ProdCode = '11A'")
+            Harness.MySql("INSERT INTO telranorTesterDB.telranorProdList VALUES ('CART-A', '11A', '페이스 카트리지', 150, 0)")
+            Dim cart = Harness.NewCode("11", 10) & "A1"
+            Harness.MySql("INSERT INTO telranorTesterDB.telranorCartridgeTbl VALUES (@p0, 150)", cart)
+            Dim cartPacking = Harness.NewCode("P", 12)
+            AddPacking(cartPacking, cart, 0)
+            Dim uncounted = Harness.NewCode("P", 12)
+            AddPacking(uncounted, Harness.NewCode("11", 10) & "A1", 0)
+            h.Scan(cartPacking)
+            Assert.Equal({New String() {"페이스 카트리지", "1", "150", "0"}}, h.Rows("pnProdInfo", {"txbProdName", "txbProdCount", "txbProdFace", "txbProdEye"}))
+            Assert.Empty(h.Messages)
+            h.Scan(uncounted)
+            Assert.Equal({"단일 제품의 샷 수를 알 수 없습니다."}, h.Messages)
         End Using
     End Sub
 
@@ -105,18 +121,30 @@ Public Class PackingTests
         AddPacking(linked, serial, 2)
         AddOrder(Harness.NewCode("E040221", 13), "release", New Object() {"IT-D", "수분 젤", 1, 0, 0})
         Harness.MySql("UPDATE " & OrderTbl & " SET Packing_Code = @p0 WHERE Item_Code = 'IT-D'", linked)
+        ' A product listed also as a consumable (index 1): its packing holds two equal rows of it,
+        ' while the order wants it and another item once each.
+        Dim gel = Harness.NewCode("GEL-", 10)
+        Harness.MySql("UPDATE telranorTesterDB.telranorComponentTbl SET ItemCode = @p0 WHERE ProdCode = '1'", gel)
+        Harness.MySql("DELETE FROM telranorTesterDB.telranorProdList WHERE ProdCode = '50Q'")
+        Harness.MySql("INSERT INTO telranorTesterDB.telranorProdList VALUES (@p0, '50Q', '수분 젤', 0, 0)", gel)
+        Dim twoGels = Harness.NewCode("P", 12)
+        AddPacking(twoGels, Harness.NewCode("50", 10) & "Q1", 0, 1)
+        Dim gelSlip = Harness.NewCode("E040221", 13)
+        AddOrder(gelSlip, Nothing, New Object() {gel, "수분 젤", 1, 0, 0}, New Object() {"IT-Z", "빗", 1, 0, 0})
         Using h As New Harness()
             MapMode(h)
+            h.Scan(gelSlip)
+            h.Scan(twoGels)
             h.Scan(slip)
             h.Scan(otherMasks)
-            Assert.Equal({"전체 수량이 맞지 않습니다."}, h.Messages)
+            Assert.Equal({"맞지 않는 제품이 포장되어 있습니다. 확인하여 주십시오.", "전체 수량이 맞지 않습니다."}, h.Messages)
             Assert.Equal(Color.Red, h.Ctl(Of GroupBox)("gbMapPkInfo").BackColor)
             h.Scan(linked)
             Assert.Equal("이미 고객과 연결된 제품입니다.", h.Messages.Last())
             h.Scan(packing)
             h.Scan("12345")
             h.Scan("712345678")
-            Assert.Equal({"양식에 맞지 않는 송장번호입니다.", "형식에 맞는 택배사가 존재하지 않습니다."}, h.Messages.Skip(2))
+            Assert.Equal({"양식에 맞지 않는 송장번호입니다.", "형식에 맞는 택배사가 존재하지 않습니다."}, h.Messages.Skip(3))
             Assert.True(OrderRows(slip).All(Function(r) r(2) = "" And r(5) = ""))
         End Using
     End Sub

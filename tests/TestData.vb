@@ -18,14 +18,14 @@ Public Module TestData
 
     ''' <summary>
     ''' A set product (model 1, type 0) of the given colour: its list entry, and a new serial with
-    ''' its face and eye cartridges. Returns the serial.
+    ''' its face and eye cartridges, the eye's serial sorting first. Returns the serial.
     ''' </summary>
     Public Function AddSetSerial(color As String, itemCode As String, face As Integer, eye As Integer) As String
         Harness.MySql("DELETE FROM telranorTesterDB.telranorProdList WHERE ProdCode = @p0 OR ItemCode = @p1", "10" & color, itemCode)
         Harness.MySql("INSERT INTO telranorTesterDB.telranorProdList VALUES (@p0, @p1, @p2, @p3, @p4)", itemCode, "10" & color, "세트 " & itemCode, face, eye)
         Dim serial = Harness.NewCode("10", 10) & color & "1"
-        Harness.MySql("INSERT INTO telranorTesterDB.telranorProductTbl VALUES (@p0, @p1, @p2)", serial, serial & "1", serial & "2")
-        Harness.MySql("INSERT INTO telranorTesterDB.telranorCartridgeTbl VALUES (@p0, @p1), (@p2, @p3)", serial & "1", face, serial & "2", eye)
+        Harness.MySql("INSERT INTO telranorTesterDB.telranorProductTbl VALUES (@p0, @p1, @p2)", serial, serial & "F", serial & "E")
+        Harness.MySql("INSERT INTO telranorTesterDB.telranorCartridgeTbl VALUES (@p0, @p1), (@p2, @p3)", serial & "F", face, serial & "E", eye)
         Return serial
     End Function
 
