@@ -1,4 +1,4 @@
--- The MES tables that Direct mode (src/frm_Main.5.vb) and the MES stand-in (stubs/) read.
+-- The MES tables that Direct mode (src/frm_Main.MappingAndSave.vb) and the MES stand-in (stubs/) read.
 CREATE TABLE IF NOT EXISTS companies (id SERIAL PRIMARY KEY, code TEXT, name TEXT);
 CREATE TABLE IF NOT EXISTS items (id SERIAL PRIMARY KEY, code TEXT, name TEXT);
 CREATE TABLE IF NOT EXISTS order_sheets (

@@ -1,29 +1,6 @@
 Partial Class frm_Main
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txbWork As System.Windows.Forms.TextBox
-    Friend WithEvents txbRequest As System.Windows.Forms.TextBox
-    Friend WithEvents lbWork As System.Windows.Forms.Label
-    Friend WithEvents lbRequest As System.Windows.Forms.Label
-    Friend WithEvents txbLabelCode As System.Windows.Forms.TextBox
-    Friend WithEvents lbLabelCode As System.Windows.Forms.Label
-    Friend WithEvents gbTimeStart As System.Windows.Forms.GroupBox
-    Friend WithEvents lbTimeStart As System.Windows.Forms.Label
-    Friend WithEvents lbMsStEye As System.Windows.Forms.Label
-    Friend WithEvents lbMsStFace As System.Windows.Forms.Label
-    Friend WithEvents lbMsStCount As System.Windows.Forms.Label
-    Friend WithEvents pnMsStProd As System.Windows.Forms.Panel
-    Friend WithEvents txbMsStEye0 As System.Windows.Forms.TextBox
-    Friend WithEvents txbMsStFace0 As System.Windows.Forms.TextBox
-    Friend WithEvents txbMsStCount0 As System.Windows.Forms.TextBox
-    Friend WithEvents txbMsStName0 As System.Windows.Forms.TextBox
-    Friend WithEvents gbTimeAver As System.Windows.Forms.GroupBox
-    Friend WithEvents lbTimeAver As System.Windows.Forms.Label
-    Friend WithEvents gbTimeEnd As System.Windows.Forms.GroupBox
-    Friend WithEvents lbTimeEnd As System.Windows.Forms.Label
-    Friend WithEvents gbTimeTotal As System.Windows.Forms.GroupBox
-    Friend WithEvents lbTimeTotal As System.Windows.Forms.Label
-
     Private Enum ProdList As Integer
         OrderCode = 0
         BuyDate = 1
