@@ -9,9 +9,9 @@ Module MySQLModule
     Private Const DataBaseName As String = "telranorOrderDB"
     Private Const UserDataBaseName As String = "telranorAccountDB"
     Private Const UserName As String = "root"
-    Private Const UserPasswrod As String = "YOUR_PASSWORD"
+    Private Const UserPassword As String = "YOUR_PASSWORD"
 
-    Private Conn As String = "Server=" & LocalHostIP & ";" & "DataBase=" & DataBaseName & ";" & "user=" & UserName & ";" & "password=" & UserPasswrod & ";"
+    Private Conn As String = "Server=" & LocalHostIP & ";" & "DataBase=" & DataBaseName & ";" & "user=" & UserName & ";" & "password=" & UserPassword & ";"
 
     Private sqlCon As New MySqlConnection(Conn)
     Private sqlCmd As New MySqlCommand

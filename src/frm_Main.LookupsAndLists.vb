@@ -175,7 +175,7 @@ Partial Public Class frm_Main
     ''' Returns True to stop the caller, both when the count cannot be read and when the packing
     ''' code is already linked to an order. Val treats non-numeric text as 0.
     ''' </summary>
-    Private Function mappingComapare(codeData As String) As Boolean
+    Private Function mappingCompare(codeData As String) As Boolean
         Dim mapMatchCnt As String
         DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Packing_Code = '" & EscapeSql(codeData) & "'"
         mapMatchCnt = DBQueryScalar(DBCmd)

@@ -103,7 +103,7 @@ Partial Public Class frm_Main
                 End If
 
                 If packingCompare(codeData) Then Return False
-                If mappingComapare(codeData) Then Return False
+                If mappingCompare(codeData) Then Return False
                 If packingSearch(codeData) Then Return False
                 If comSearch(codeData) Then Return False
                 If packDateSearch(codeData) Then Return False

@@ -27,9 +27,9 @@ Partial Public Class frm_Main
             If (setCodeInsert() = True) Then
                 For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
                     DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(0, i)) & "'"
-                    Dim DB_Command_Exestate As String = DBQueryScalar(DBCmd)
+                    Dim existCount As String = DBQueryScalar(DBCmd)
                     ' The text "False" is treated as a failed count query.
-                    If (DB_Command_Exestate = "False") Then
+                    If (existCount = "False") Then
                         MsgBox("세트 데이터를 저장하는 도중 오류가 발생하였습니다.", vbCritical)
                         Return True
                     End If
@@ -44,7 +44,7 @@ Partial Public Class frm_Main
 
                     ' The count decides, per component item, whether a new row is inserted or the
                     ' existing one updated.
-                    If (DB_Command_Exestate = 0) Then
+                    If (existCount = 0) Then
                         DBCmd = "INSERT INTO " & applyOrderDB & "(DATETIME,Order_Code,DATE,Account_Code,Account_Name,Charge_Code,Warehouse,Orderer_Code,Orderer_Name,Country,Receiver_Name,Phone_Number,ZipCode,Address,Refer,Shipment_Date,Item_Code,Item_Name,Item_Count,Apply_Face,Apply_Eye,Invoice_Number,Packing_Code,Serial_Number,release_state) VALUE(Now(),'" & SqlText(txbMapState.Text) & "'," & defaultData(0) & "," & defaultData(1) & "," & defaultData(2) & "," & defaultData(3) & "," & defaultData(4) & "," & defaultData(5) & "," & defaultData(6) & "," & defaultData(7) & "," & defaultData(8) & "," & defaultData(9) & "," & defaultData(10) & "," & defaultData(11) & "," & defaultData(12) & ",'" & SqlText(nowToday) & "','" & SqlText(ChkItemSet(0, i)) & "','" & SqlText(ChkItemSet(1, i)) & "','" & SqlText(ChkItemSet(2, i)) & "','" & SqlText(ChkItemSet(3, i)) & "','" & SqlText(ChkItemSet(4, i)) & "','" & SqlText(txbInv.Text) & "','" & SqlText(txbMapPacking.Text) & "'," & SerialNum & ",'release'" & ")"
                     Else
                         DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = '" & SqlText(nowToday) & "', Item_Count = '" & SqlText(ChkItemSet(2, i)) & "', Invoice_Number = '" & SqlText(txbInv.Text) & "', Packing_Code= '" & SqlText(txbMapPacking.Text) & "',Serial_Number= " & SerialNum & ",release_state='release'" & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(0, i)) & "'"

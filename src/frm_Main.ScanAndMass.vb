@@ -548,7 +548,7 @@ Partial Public Class frm_Main
                     Return False
                 End If
 
-                If mappingComapare(codeData) = True Then
+                If mappingCompare(codeData) = True Then
                     Return False
                 End If
                 ''''제품 번호에서 봉투코드가 스캔되었는지 확인.

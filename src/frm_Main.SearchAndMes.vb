@@ -1,5 +1,5 @@
 Imports State_Comparision_Ver_1._0._0.MySQLModule
-Imports State_Comparision_Ver_1._0._0.mesAPIMoudule
+Imports State_Comparision_Ver_1._0._0.mesAPIModule
 Imports Newtonsoft.Json.Linq
 
 Partial Public Class frm_Main
@@ -12,7 +12,7 @@ Partial Public Class frm_Main
     '제품의 개수를 확인하는 부분이다.
     Private Function statePackmsCompare() As Boolean
         ' Reset for every packed column so a match from the previous column does not carry over.
-        Dim pakable As Boolean
+        Dim packable As Boolean
         ' Returns True when the packed list does not match the expected list, False when it does.
         ' Each packed column must find an expected column, not yet taken by another packed column,
         ' with the same code and equal rows 2, 3 and 4. The first packed column that finds none is
@@ -20,22 +20,22 @@ Partial Public Class frm_Main
         Dim taken(ChkItemSet.GetLength(1) - 1) As Boolean
         If ChkItemSet.GetLength(1) = packItemSet.GetLength(1) Then
             For packCnt = 0 To packItemSet.GetLength(1) - 1
-                pakable = False
+                packable = False
                 For chkCnt = 0 To ChkItemSet.GetLength(1) - 1
                     Dim tmpProdCode As String
 
                     '/ 구분자로 구분 명으로 시작 제목과 수못 저장
-                    Dim Rin As String = packItemSet(0, packCnt)
+                    Dim cutData As String = packItemSet(0, packCnt)
                     ' A packed code may hold several codes joined by "/". For "A/B/C" UBound is 2,
                     ' and the loop tries "A", then "B", then the remainder "C" against the
                     ' expected code.
-                    Dim blackmarkIndex As Int16 = UBound(Split(packItemSet(0, packCnt), "/"))
-                    For i = 0 To blackmarkIndex
-                        If i = blackmarkIndex Then
-                            tmpProdCode = Microsoft.VisualBasic.Mid(Rin, 1, Rin.Length)
+                    Dim slashCount As Int16 = UBound(Split(packItemSet(0, packCnt), "/"))
+                    For i = 0 To slashCount
+                        If i = slashCount Then
+                            tmpProdCode = Microsoft.VisualBasic.Mid(cutData, 1, cutData.Length)
                         Else
-                            tmpProdCode = Microsoft.VisualBasic.Mid(Rin, 1, InStr(Rin, "/") - 1)
-                            Rin = Microsoft.VisualBasic.Mid(Rin, InStr(Rin, "/") + 1, Rin.Length)
+                            tmpProdCode = Microsoft.VisualBasic.Mid(cutData, 1, InStr(cutData, "/") - 1)
+                            cutData = Microsoft.VisualBasic.Mid(cutData, InStr(cutData, "/") + 1, cutData.Length)
                         End If
 
                         If tmpProdCode = ChkItemSet(0, chkCnt) And Not taken(chkCnt) Then
@@ -54,9 +54,9 @@ Partial Public Class frm_Main
                                             ' codes joined by "/".
                                             ChkItemSet(5, chkCnt) &= "/" & packItemSet(5, packCnt)
                                         End If
-                                        pakable = True
+                                        packable = True
                                         taken(chkCnt) = True
-                                        ' This leaves only the segment loop. The check on pakable
+                                        ' This leaves only the segment loop. The check on packable
                                         ' below also leaves the loop over expected columns, so
                                         ' each packed column is matched at most once.
                                         Exit For
@@ -65,11 +65,11 @@ Partial Public Class frm_Main
                             End If
                         End If
                     Next
-                    If pakable = True Then
+                    If packable = True Then
                         Exit For
                     End If
                 Next
-                If pakable = False Then
+                If packable = False Then
                     For txtboxColorchange = 0 To 3
                         ' txbArrayList must have a row for every packed column and at least four
                         ' columns.
@@ -655,16 +655,16 @@ Partial Public Class frm_Main
     Private Function serialDivision() As Boolean
         'Merge된 시리얼 코드에서 /로 묶인 부분이 존재하는 지 확인 후 분해
         For indexPSerial = 0 To pSerialList_max_index
-            Dim blackmarkIndex As Int16
+            Dim slashCount As Int16
             Dim findSerial As String = pSerialData(indexPSerial)
             ' "0" marks a slot with no serial. A slot can hold several serials joined by "/", and
             ' they are split the same way as the packed codes in statePackmsCompare.
             If findSerial <> "0" Then
                 Dim line() As String = Split(findSerial, "/")
-                blackmarkIndex = UBound(line)
-                For i = 0 To blackmarkIndex
+                slashCount = UBound(line)
+                For i = 0 To slashCount
                     Dim tmpSerialCode As String
-                    If i = blackmarkIndex Then
+                    If i = slashCount Then
                         ' The last segment is whatever is left after the earlier cuts.
                         tmpSerialCode = findSerial
                     Else

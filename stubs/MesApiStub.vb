@@ -1,4 +1,4 @@
-' Stand-in for the MES REST API (src/mesAPIMoudule.vb), a server that cannot be had here. It serves
+' Stand-in for the MES REST API (src/mesAPIModule.vb), a server that cannot be had here. It serves
 ' only what the program calls, on an address given as its first argument, backed by the MES's
 ' PostgreSQL database mes-taltetec (PG_HOST): POST auths/token against the users it keeps in
 ' mes_users, GET item-outflows/page and PUT item-outflows/id/N, each of the last two with a token

@@ -3,7 +3,7 @@ Imports System.Net
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
 
-Module mesAPIMoudule
+Module mesAPIModule
     Private apiURL As String = If(Environment.GetEnvironmentVariable("MES_API_URL"), "http://203.0.113.10:3030/")
     Private loginIDAPI As String = "userid"
     Private loginPWAPI As String = "password"
