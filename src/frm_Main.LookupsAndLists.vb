@@ -9,20 +9,20 @@ Partial Public Class frm_Main
     Private Function serialSearch(serialData As String) As Boolean
         ' The comparisons below convert these characters to numbers. A non-digit or missing
         ' character raises an exception instead of reaching the format message.
-        Dim Diff_prodMain As String = Mid(serialData, 1, 1)
-        Dim Diff_subDiv As String = Mid(serialData, 2, 1)
+        Dim Diff_prodMain As String = Mid(serialData, modelPosition, 1)
+        Dim Diff_subDiv As String = Mid(serialData, typePosition, 1)
         Dim singleShotMatch As String
 
         ' Product types 1, 2 and 4 have separate counts in chkItem(3) and chkItem(4). Subtype 0 is
         ' a set whose face and eye cartridge counts are looked up together.
-        If Diff_prodMain = 1 Or Diff_prodMain = 2 Or Diff_prodMain = 4 Then
-            If Diff_subDiv = 0 Then
+        If Diff_prodMain = modelList.PRO Or Diff_prodMain = modelList.LUX Or Diff_prodMain = modelList.Alpha Then
+            If Diff_subDiv = typeList.prodSet_V1 Then
                 ' One row holds the face cartridge's count, then the eye cartridge's, even where both
                 ' are the same cartridge.
                 DBCmd = "SELECT fc.Ct_Max_ShotCnt, ec.Ct_Max_ShotCnt FROM " & applyProdDB & " AS pd JOIN " & applyCartDB & " AS fc ON fc.Product_SN = pd.FaceCart_SN JOIN " & applyCartDB & " AS ec ON ec.Product_SN = pd.EyeCart_SN WHERE pd.Product_SN = @serial"
                 If DBQueryReader(DBCmd, New MySqlParameter("@serial", serialData)) Then
-                    chkItem(3) = sqlDataQuery(0)
-                    chkItem(4) = sqlDataQuery(1)
+                    chkItem(itemInfoList.face) = sqlDataQuery(0)
+                    chkItem(itemInfoList.eye) = sqlDataQuery(1)
                 Else
                     MsgBox("세트 제품의 샷 수를 알 수 없습니다.", MsgBoxStyle.Exclamation)
                     Return False
@@ -34,19 +34,19 @@ Partial Public Class frm_Main
                 If singleShotMatch = "FAIL" Then Return False
                 ' Subtypes 1 and 3 put the count in chkItem(3) and subtype 2 puts it in
                 ' chkItem(4); the other slot is "0".
-                If Diff_subDiv = 1 Or Diff_subDiv = 3 Then
-                    chkItem(3) = singleShotMatch
-                    chkItem(4) = "0"
-                ElseIf Diff_subDiv = 2 Then
-                    chkItem(3) = "0"
-                    chkItem(4) = singleShotMatch
+                If Diff_subDiv = typeList.prodFace_V2 Or Diff_subDiv = typeList.prodBody Then
+                    chkItem(itemInfoList.face) = singleShotMatch
+                    chkItem(itemInfoList.eye) = "0"
+                ElseIf Diff_subDiv = typeList.prodEye Then
+                    chkItem(itemInfoList.face) = "0"
+                    chkItem(itemInfoList.eye) = singleShotMatch
                 Else
                     MsgBox("형식에 맞지 않은 바코드가 존재합니다.", MsgBoxStyle.Critical)
                     Return False
                 End If
             End If
         Else
-            If Diff_prodMain = 3 Then
+            If Diff_prodMain = modelList.MAXIMUM Then
                 TDUseCompare = True
             Else
                 TDUseCompare = False
@@ -55,9 +55,9 @@ Partial Public Class frm_Main
             If singleShotMatch = "FAIL" Then Return False
             ' And binds tighter than Or, so this reads as subtype 0, subtype 1, or product 6 with
             ' subtype 3. For example "63" passes and "33" is rejected.
-            If Diff_subDiv = 0 Or Diff_subDiv = 1 Or Diff_prodMain = 6 And Diff_subDiv = 3 Then
-                chkItem(3) = singleShotMatch
-                chkItem(4) = singleShotMatch
+            If Diff_subDiv = typeList.prodSet_V1 Or Diff_subDiv = typeList.prodFace_V2 Or Diff_prodMain = modelList.Effect And Diff_subDiv = typeList.prodBody Then
+                chkItem(itemInfoList.face) = singleShotMatch
+                chkItem(itemInfoList.eye) = singleShotMatch
             Else
                 MsgBox("형식에 맞지 않은 바코드가 존재합니다.", MsgBoxStyle.Critical)
                 Return False
@@ -96,25 +96,25 @@ Partial Public Class frm_Main
 
         Dim itemSet(,) As String = If(rdbState.Checked, ChkItemSet, packItemSet)
         Dim col As Integer = 0
-        If itemSet(0, 0) = Nothing Then
+        If itemSet(itemInfoList.code, 0) = Nothing Then
             ReDim itemSet(8, 0)
         Else
             For col = 0 To itemSet.GetLength(1) - 1
-                If itemSet(0, col) = ProductCode And itemSet(3, col) = chkItem(3) And itemSet(4, col) = chkItem(4) Then
-                    itemSet(2, col) = itemSet(2, col) + 1
-                    itemSet(5, col) = itemSet(5, col) & "/" & serialData
+                If itemSet(itemInfoList.code, col) = ProductCode And itemSet(itemInfoList.face, col) = chkItem(itemInfoList.face) And itemSet(itemInfoList.eye, col) = chkItem(itemInfoList.eye) Then
+                    itemSet(itemInfoList.count, col) = itemSet(itemInfoList.count, col) + 1
+                    itemSet(itemInfoList.id_Serial, col) = itemSet(itemInfoList.id_Serial, col) & "/" & serialData
                     Return True
                 End If
             Next
             ReDim Preserve itemSet(8, col)
         End If
-        itemSet(0, col) = ProductCode
-        itemSet(1, col) = ProductName
-        itemSet(2, col) = 1
-        itemSet(3, col) = chkItem(3)
-        itemSet(4, col) = chkItem(4)
-        itemSet(5, col) = serialData
-        itemSet(8, col) = 0
+        itemSet(itemInfoList.code, col) = ProductCode
+        itemSet(itemInfoList.name, col) = ProductName
+        itemSet(itemInfoList.count, col) = 1
+        itemSet(itemInfoList.face, col) = chkItem(itemInfoList.face)
+        itemSet(itemInfoList.eye, col) = chkItem(itemInfoList.eye)
+        itemSet(itemInfoList.id_Serial, col) = serialData
+        itemSet(itemInfoList.pk_Type, col) = 0
         If rdbState.Checked Then ChkItemSet = itemSet Else packItemSet = itemSet
         Return True
     End Function
@@ -237,10 +237,10 @@ Partial Public Class frm_Main
 
             If type Then
                 maxIndex = ChkItemSet.GetLength(1) - 1
-                StateTxbClear(1)
+                StateTxbClear(funcList.mapstate)
             Else
                 maxIndex = packItemSet.GetLength(1) - 1
-                StateTxbClear(2)
+                StateTxbClear(funcList.mappack)
                 ' Packing mode replaces txbArrayList. After this call the array holds the packing
                 ' textboxes, not the ones ListSetting created for editing.
                 ReDim txbArrayList(maxIndex, 3)
@@ -250,16 +250,16 @@ Partial Public Class frm_Main
                 For j = 0 To 3
                     txbValue = New TextBox
                     If i = 0 Then
-                        yVal = 3
+                        yVal = prodMapStartCol
                     Else
                         ' Rows are 39 pixels high with a 5 pixel gap, so the tops run 3, 47, 91.
                         ' yVal moves once per row, on column 0.
-                        If j = 0 Then yVal = yVal + 39 + 5
+                        If j = 0 Then yVal = yVal + prodMapHeight + maplocplus
                     End If
                     txbValue.Name = txbSetName(j) & i
                     pntype.Controls.Add(txbValue)
                     txbValue.Font = New Font("함초롱바탕", 18, FontStyle.Bold)
-                    txbValue.Size = New Size(prodInfoWidth(j), 39)
+                    txbValue.Size = New Size(prodInfoWidth(j), prodMapHeight)
                     txbValue.Location = New Point(prodInfoRow(j), yVal)
                     If type Then
                         ' Column j + 1 is shown because column 0 holds Item_Code, which is not
@@ -267,11 +267,11 @@ Partial Public Class frm_Main
                         txbValue.Text = ChkItemSet(j + 1, i)
                         ' Adds Item_Count (column 2) once per row, on the j = 2 pass. The totals
                         ' are not reset here, so repeated calls keep adding to them.
-                        If j = 2 Then stateFullCount += ChkItemSet(2, i)
+                        If j = 2 Then stateFullCount += ChkItemSet(itemInfoList.count, i)
                     Else
                         txbValue.Text = packItemSet(j + 1, i)
                         txbArrayList(i, j) = txbValue
-                        If j = 2 Then packFullCount += packItemSet(2, i)
+                        If j = 2 Then packFullCount += packItemSet(itemInfoList.count, i)
                     End If
                     txbValue.ReadOnly = True
                     txbValue.BackColor = Color.White
@@ -306,8 +306,8 @@ Partial Public Class frm_Main
             Dim txbValue As TextBox
             Dim btnSetting As Button
 
-            StateTxbClear(0)
-            txbNameValue(0)
+            StateTxbClear(funcList.search)
+            txbNameValue(funcList.search)
 
             ReDim txbArrayList(ChkItemSet.GetLength(1) - 1, 3)
             ReDim btnArrayList(ChkItemSet.GetLength(1) - 1, 1)
@@ -319,11 +319,11 @@ Partial Public Class frm_Main
                     btnSetting = New Button
 
                     If i = 0 Then
-                        yVal = 57
+                        yVal = prodInfoStartCol
                     Else
                         ' Rows are 49 pixels high with a 10 pixel gap, so the tops run 57, 116,
                         ' 175.
-                        If j = 0 Then yVal = yVal + 49 + 10
+                        If j = 0 Then yVal = yVal + prodInfoHeight + locplus
                     End If
 
                     ' Columns 0 to 3 are textboxes, column 4 is the modify button and column 5 the
@@ -333,7 +333,7 @@ Partial Public Class frm_Main
                         pnProdInfo.Controls.Add(txbValue)
                         txbArrayList(i, j) = txbValue
                         txbValue.Font = New Font("함초롱바탕", 24, FontStyle.Bold)
-                        txbValue.Size = New Size(prodInfoWidth(j), 49)
+                        txbValue.Size = New Size(prodInfoWidth(j), prodInfoHeight)
                         txbValue.Location = New Point(prodInfoRow(j), yVal)
                         txbValue.Text = ChkItemSet(j + 1, i)
                         txbValue.ReadOnly = True
@@ -345,7 +345,7 @@ Partial Public Class frm_Main
                             ' Buttons are named txbSetName(j) & i so the double-click handlers can
                             ' find them by name.
                             btnSetting.Name = txbSetName(j) & i
-                            If j = 4 Then
+                            If j = txbList.Modify Then
                                 btnSetting.Text = "수정"
                                 AddHandler btnSetting.Click, AddressOf ModifyClick
                             Else
@@ -355,7 +355,7 @@ Partial Public Class frm_Main
                             pnProdInfo.Controls.Add(btnSetting)
                             btnArrayList(i, j - 4) = btnSetting
                             btnSetting.Font = New Font("함초롱바탕", 18, FontStyle.Bold)
-                            btnSetting.Size = New Size(prodInfoWidth(j), 49)
+                            btnSetting.Size = New Size(prodInfoWidth(j), prodInfoHeight)
                             btnSetting.Location = New Point(prodInfoRow(j), yVal - 3)
                             ' Buttons start disabled; double-clicking the modify or remove label
                             ' enables them.
@@ -421,16 +421,16 @@ Partial Public Class frm_Main
         If DBQueryReader(DBCmd) Then
             ' Only the first row is read. If the DISTINCT query returns several rows, the rest are
             ' ignored.
-            ProdSelect(0) = sqlDataQuery(0)
-            ProdSelect(1) = sqlDataQuery(1)
-            ProdSelect(2) = sqlDataQuery(2)
-            ProdSelect(3) = sqlDataQuery(3)
-            ProdSelect(4) = sqlDataQuery(4)
-            ProdSelect(5) = sqlDataQuery(5)
-            ProdSelect(6) = sqlDataQuery(6)
-            ProdSelect(7) = sqlDataQuery(7)
-            ProdSelect(8) = sqlDataQuery(8)
-            ProdSelect(9) = sqlDataQuery(9)
+            ProdSelect(ProdList.OrderCode) = sqlDataQuery(0)
+            ProdSelect(ProdList.BuyDate) = sqlDataQuery(1)
+            ProdSelect(ProdList.AccountCode) = sqlDataQuery(2)
+            ProdSelect(ProdList.AccountName) = sqlDataQuery(3)
+            ProdSelect(ProdList.OrdererCode) = sqlDataQuery(4)
+            ProdSelect(ProdList.OrdererName) = sqlDataQuery(5)
+            ProdSelect(ProdList.phone) = sqlDataQuery(6)
+            ProdSelect(ProdList.zip) = sqlDataQuery(7)
+            ProdSelect(ProdList.Address) = sqlDataQuery(8)
+            ProdSelect(ProdList.Refer) = sqlDataQuery(9)
             gb_map_state.BackColor = SystemColors.Control
         Else
             ' On a missing order every field shows N/A and the group box turns red until a later
@@ -444,16 +444,16 @@ Partial Public Class frm_Main
     End Function
 
     Private Sub nolinkOutput()
-        ProdSelect(0) = "N/A"
-        ProdSelect(1) = "N/A"
-        ProdSelect(2) = "N/A"
-        ProdSelect(3) = "N/A"
-        ProdSelect(4) = "N/A"
-        ProdSelect(5) = "N/A"
-        ProdSelect(6) = "N/A"
-        ProdSelect(7) = "N/A"
-        ProdSelect(8) = "N/A"
-        ProdSelect(9) = "N/A"
+        ProdSelect(ProdList.OrderCode) = "N/A"
+        ProdSelect(ProdList.BuyDate) = "N/A"
+        ProdSelect(ProdList.AccountCode) = "N/A"
+        ProdSelect(ProdList.AccountName) = "N/A"
+        ProdSelect(ProdList.OrdererCode) = "N/A"
+        ProdSelect(ProdList.OrdererName) = "N/A"
+        ProdSelect(ProdList.phone) = "N/A"
+        ProdSelect(ProdList.zip) = "N/A"
+        ProdSelect(ProdList.Address) = "N/A"
+        ProdSelect(ProdList.Refer) = "N/A"
         gb_map_state.BackColor = Color.Red
     End Sub
 
@@ -570,11 +570,11 @@ Partial Public Class frm_Main
         DelFuncSwitch = Not DelFuncSwitch
         If DelFuncSwitch Then
             For i = indexVal - 1 To 0 Step -1
-                pnProdInfo.Controls(txbSetName(5) & i).Enabled = True
+                pnProdInfo.Controls(txbSetName(txbList.Remove) & i).Enabled = True
             Next
         Else
             For i = indexVal - 1 To 0 Step -1
-                pnProdInfo.Controls(txbSetName(5) & i).Enabled = False
+                pnProdInfo.Controls(txbSetName(txbList.Remove) & i).Enabled = False
             Next
         End If
     End Sub
@@ -591,17 +591,17 @@ Partial Public Class frm_Main
         ' Editing unlocks count, face and eye (columns 1 to 3); the item name stays read-only.
         If ModifySwitch Then
             For i = indexVal - 1 To 0 Step -1
-                txbArrayList(i, 1).ReadOnly = False
-                txbArrayList(i, 2).ReadOnly = False
-                txbArrayList(i, 3).ReadOnly = False
-                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(4) & i).Enabled = True
+                txbArrayList(i, txbList.Count).ReadOnly = False
+                txbArrayList(i, txbList.Face).ReadOnly = False
+                txbArrayList(i, txbList.Eye).ReadOnly = False
+                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(txbList.Modify) & i).Enabled = True
             Next
         Else
             For i = indexVal - 1 To 0 Step -1
-                txbArrayList(i, 1).ReadOnly = True
-                txbArrayList(i, 2).ReadOnly = True
-                txbArrayList(i, 3).ReadOnly = True
-                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(4) & i).Enabled = False
+                txbArrayList(i, txbList.Count).ReadOnly = True
+                txbArrayList(i, txbList.Face).ReadOnly = True
+                txbArrayList(i, txbList.Eye).ReadOnly = True
+                If Not ModifyListSwitch Then pnProdInfo.Controls(txbSetName(txbList.Modify) & i).Enabled = False
             Next
             ' Leaving modify mode while ModifyListSwitch is set rebuilds the list from ChkItemSet.
             If ModifyListSwitch Then
@@ -614,12 +614,12 @@ Partial Public Class frm_Main
         ' The row is recovered from the button's TabIndex with the formula (TabIndex - 16) / 6.
         ' This assumes the panel's controls get TabIndex values in the order ListSetting adds
         ' them.
-        Dim idx As Int16 = DirectCast(sender, Button).TabIndex - 16
+        Dim idx As Int16 = DirectCast(sender, Button).TabIndex - indexDefault
         ' Dividing with / gives a Double, and storing it back in the Int16 rounds to the nearest
         ' whole number with ties to even. It does not truncate, so 10 / 6 becomes 2.
-        idx = idx / 6
+        idx = idx / indexRange
 
-        DBCmd = "SELECT Packing_Code FROM " & applyOrderDB & " WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(0, idx)) & "'"
+        DBCmd = "SELECT Packing_Code FROM " & applyOrderDB & " WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(itemInfoList.code, idx)) & "'"
         Dim checkPackingCode As String = DBQueryScalar(DBCmd)
         ' Only items with a blank Packing_Code can be removed. A failed lookup returns the text
         ' "False", which is not blank, so it ends in the already-registered message.
@@ -627,7 +627,7 @@ Partial Public Class frm_Main
             ' Removal renames Order_Code to "null_" plus the order code, so A123 becomes
             ' null_A123. The row then drops out of every Order_Code lookup here but stays in the
             ' table.
-            DBCmd = "UPDATE " & applyOrderDB & " SET Order_Code = 'null_" & EscapeSql(txbChkState.Text) & "' WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(0, idx)) & "'"
+            DBCmd = "UPDATE " & applyOrderDB & " SET Order_Code = 'null_" & EscapeSql(txbChkState.Text) & "' WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(itemInfoList.code, idx)) & "'"
 
             If DBCommand(DBCmd) Then
                 ' modifyResetList returns True on failure. After the last item is removed, the
@@ -649,7 +649,7 @@ Partial Public Class frm_Main
         ' An order with no rows left, for example after its last item was removed, just clears the
         ' list and counts as success.
         If delOrder_Search(codeData) Then
-            StateTxbClear(0)
+            StateTxbClear(funcList.search)
             Return False
         Else
             If orderer_Search(codeData) Then
@@ -672,11 +672,11 @@ Partial Public Class frm_Main
     End Function
 
     Private Sub ModifyClick(sender As Object, e As EventArgs)
-        Dim idx As Int16 = DirectCast(sender, Button).TabIndex - 16
-        idx = idx / 6
+        Dim idx As Int16 = DirectCast(sender, Button).TabIndex - indexDefault
+        idx = idx / indexRange
         ' Columns 1 to 3 of the row map to Item_Count, Apply_Face and Apply_Eye. Every row of the
         ' order with that Item_Code is updated.
-        DBCmd = "UPDATE " & applyOrderDB & " SET Item_Count = '" & EscapeSql(txbArrayList(idx, 1).Text) & "', Apply_Face = '" & EscapeSql(txbArrayList(idx, 2).Text) & "', Apply_Eye = '" & EscapeSql(txbArrayList(idx, 3).Text) & "' WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(0, idx)) & "'"
+        DBCmd = "UPDATE " & applyOrderDB & " SET Item_Count = '" & EscapeSql(txbArrayList(idx, txbList.Count).Text) & "', Apply_Face = '" & EscapeSql(txbArrayList(idx, txbList.Face).Text) & "', Apply_Eye = '" & EscapeSql(txbArrayList(idx, txbList.Eye).Text) & "' WHERE Order_Code = '" & EscapeSql(txbChkState.Text) & "' AND Item_Code = '" & EscapeSql(ChkItemSet(itemInfoList.code, idx)) & "'"
         If DBCommand(DBCmd) Then
             MsgBox("수정 완료", MsgBoxStyle.Information)
         Else
@@ -696,8 +696,8 @@ Partial Public Class frm_Main
         mapPackOk = False
         mapInvOk = False
 
-        StateTxbClear(1)
-        StateTxbClear(2)
+        StateTxbClear(funcList.mapstate)
+        StateTxbClear(funcList.mappack)
         topInfoClear()
         compareValueClean()
         ' Leaves a one-row array instead of Nothing, so GetLength(1) still works before the next

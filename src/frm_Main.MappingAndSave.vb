@@ -68,7 +68,7 @@ Partial Public Class frm_Main
             End If
 
             ' Invoice numbers shorter than six characters are rejected.
-            If txbInv.Text.Length < 6 Then                                  '길이 체크
+            If txbInv.Text.Length < invLimitCount Then                                  '길이 체크
                 txbInv.BackColor = Color.Red
                 MsgBox("양식에 맞지 않는 송장번호입니다.", MsgBoxStyle.Exclamation)
                 Return False
@@ -83,7 +83,7 @@ Partial Public Class frm_Main
             ' Only a first digit of 3, 4, 5 or 6 passes. Val turns a non-digit first character
             ' into 0, which fails.
             Dim noChk As Short = CShort(Val(Mid(txbInv.Text, 1, 1)))
-            If noChk <> 4 And noChk <> 6 And noChk <> 5 And noChk <> 3 Then
+            If noChk <> invList.hanjin And noChk <> invList.cj And noChk <> invList.hanjin2 And noChk <> invList.cj2 Then
                 txbInv.BackColor = Color.Red
                 MsgBox("형식에 맞는 택배사가 존재하지 않습니다.", MsgBoxStyle.Exclamation)
                 Return False
@@ -94,7 +94,7 @@ Partial Public Class frm_Main
         Else
             ' Any 12-character scan is taken as a packing code, and every other length as an order
             ' slip.
-            If codeData.Length = 12 Then
+            If codeData.Length = packingLength Then
                 packFullCount = 0
                 ReDim packItemSet(0, 0)
                 If rdbStateInv.Checked Then
@@ -112,7 +112,7 @@ Partial Public Class frm_Main
                 txbMapPacking.Text = codeData
 
                 '매칭 목록 작성
-                If packListSetting(pnMapPkProd, 2, False) Then Return False
+                If packListSetting(pnMapPkProd, funcList.mappack, False) Then Return False
 
                 gbMapPkInfo.BackColor = Color.ForestGreen
                 mapPackOk = True
@@ -120,7 +120,7 @@ Partial Public Class frm_Main
                 ' A slip is recognised only by its first seven characters against firstState(0) or
                 ' its first three against firstState(1). Mid on a shorter code just returns fewer
                 ' characters, so it fails to match.
-                If Mid(codeData, 1, 7) = firstState(0) Or Mid(codeData, 1, 3) = firstState(1) Then
+                If Mid(codeData, 1, 7) = firstState(firstStateList.ERP) Or Mid(codeData, 1, 3) = firstState(firstStateList.MES) Then
                     setCodeUse = False
                     stateFullCount = 0
                     If ckbAPIUse.Checked Then
@@ -153,20 +153,20 @@ Partial Public Class frm_Main
                     If setCodeParsing() Then Return False
 
                     '매칭 목록 작성 (passing all)
-                    If packListSetting(pnMapStProd, 1, True) Then Return False
+                    If packListSetting(pnMapStProd, funcList.mapstate, True) Then Return False
                 Else                    '1. 그 외
                     MsgBox("해당 번호의 데이터를 찾을 수 없습니다. 번호를 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                     Return False
                 End If
 
                 '출력
-                txbMapState.Text = ProdSelect(0)
-                txbMapDate.Text = ProdSelect(1)
+                txbMapState.Text = ProdSelect(ProdList.OrderCode)
+                txbMapDate.Text = ProdSelect(ProdList.BuyDate)
                 ' On the Postgres path slot 5 is receiver_name, 3 is the partner company name and
                 ' 9 is the outflow description, as filled by stateinfoRun_API.
-                txbMapOrder.Text = ProdSelect(5)
-                txbMapAccount.Text = ProdSelect(3)
-                txbMapRefer.Text = ProdSelect(9)
+                txbMapOrder.Text = ProdSelect(ProdList.OrdererName)
+                txbMapAccount.Text = ProdSelect(ProdList.AccountName)
+                txbMapRefer.Text = ProdSelect(ProdList.Refer)
                 gbMapStInfo.BackColor = System.Drawing.Color.ForestGreen
                 mapStateOK = True
             End If
@@ -241,10 +241,10 @@ Partial Public Class frm_Main
                 For i As Integer = 0 To pgDataQuery.Length - 1
                     ProdSelect(i + 1) = CStr(pgDataQuery(i))
                 Next
-                ProdSelect(0) = CodeData
+                ProdSelect(ProdList.OrderCode) = CodeData
 
                 ' A description of "0" is shown as blank.
-                If ProdSelect(9) = "0" Then ProdSelect(9) = String.Empty
+                If ProdSelect(ProdList.Refer) = "0" Then ProdSelect(ProdList.Refer) = String.Empty
 
                 Return True
             Else
@@ -286,7 +286,7 @@ Partial Public Class frm_Main
                 For i As Integer = 0 To setFullCount        'keyValue 기준 갯수만큼 초기에 값 생성
                     For sp As Integer = 0 To 4
                         Select Case sp
-                            Case 0                          '상태 값 확인 - 변경 확인용.
+                            Case directData.state                          '상태 값 확인 - 변경 확인용.
                                 ' Skips the row's remaining values by adding 5 before any has been
                                 ' consumed. Its ChkItemSet column keeps the empty values from
                                 ' ReDim and still counts in GetLength(1).
@@ -294,14 +294,14 @@ Partial Public Class frm_Main
                                     sumCount += 5
                                     GoTo loopChkFail
                                 End If
-                            Case 1
-                                ChkItemSet(0, i) = CStr(pgDataQuery(sumCount))
-                            Case 2
-                                ChkItemSet(1, i) = CStr(pgDataQuery(sumCount))
-                            Case 3
-                                ChkItemSet(2, i) = CStr(pgDataQuery(sumCount))
-                            Case 4
-                                ChkItemSet(5, i) = CStr(pgDataQuery(sumCount))
+                            Case directData.code
+                                ChkItemSet(itemInfoList.code, i) = CStr(pgDataQuery(sumCount))
+                            Case directData.name
+                                ChkItemSet(itemInfoList.name, i) = CStr(pgDataQuery(sumCount))
+                            Case directData.count
+                                ChkItemSet(itemInfoList.count, i) = CStr(pgDataQuery(sumCount))
+                            Case directData.id
+                                ChkItemSet(itemInfoList.id_Serial, i) = CStr(pgDataQuery(sumCount))
                             Case Else
                                 MsgBox("잘못된 경로 개입입니다. useAPIDirect !", MsgBoxStyle.Critical)
                                 Return False
@@ -311,7 +311,7 @@ Partial Public Class frm_Main
 loopChkFail:
                     ' Runs for every row, skipped or not, so the serial slot always starts as
                     ' Nothing. The state-mode array has no serial slot.
-                    If Not rdbState.Checked Then ChkItemSet(10, i) = Nothing             'serial code 사전 초기화.
+                    If Not rdbState.Checked Then ChkItemSet(itemInfoList.serial, i) = Nothing             'serial code 사전 초기화.
                 Next
 
                 Return True
@@ -409,17 +409,17 @@ loopChkFail:
             If setCodeUse Then      '전표로 사용 기존 이동
                 For i As Integer = 0 To apiItemSet.GetLength(1) - 1
                     If rdbStateInv.Checked Then
-                        jsonText = "{""expectedOutCount"":" & apiItemSet(2, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
+                        jsonText = "{""expectedOutCount"":" & apiItemSet(itemInfoList.count, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
                     Else
-                        If apiItemSet(9, i) = 0 Then
-                            jsonText = "{""expectedOutCount"":" & apiItemSet(2, i) & ",""serialNumber"":""" & apiItemSet(10, i) & """,""invoiceNumber"":""" & txbInv.Text & """}"
+                        If apiItemSet(itemInfoList.type, i) = 0 Then
+                            jsonText = "{""expectedOutCount"":" & apiItemSet(itemInfoList.count, i) & ",""serialNumber"":""" & apiItemSet(itemInfoList.serial, i) & """,""invoiceNumber"":""" & txbInv.Text & """}"
                         Else
-                            jsonText = "{""expectedOutCount"":" & apiItemSet(2, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
+                            jsonText = "{""expectedOutCount"":" & apiItemSet(itemInfoList.count, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
                         End If
                     End If
                     ' Row 5 is the target id. Only "-1" counts as missing, and PUTs already sent
                     ' for earlier items are not undone here.
-                    mesReturn = apiRequest_PUT(jsonText, apiItemSet(5, i))
+                    mesReturn = apiRequest_PUT(jsonText, apiItemSet(itemInfoList.id_Serial, i))
                     If mesReturn = "-1" Then
                         MsgBox("MES에 해당 데이터가 존재하지 않습니다. 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                         Return True
@@ -428,15 +428,15 @@ loopChkFail:
             Else
                 For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
                     If rdbStateInv.Checked Then
-                        jsonText = "{""expectedOutCount"":" & ChkItemSet(2, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
+                        jsonText = "{""expectedOutCount"":" & ChkItemSet(itemInfoList.count, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
                     Else
-                        If ChkItemSet(9, i) = 0 Then
-                            jsonText = "{""expectedOutCount"":" & ChkItemSet(2, i) & ",""serialNumber"":""" & ChkItemSet(10, i) & """,""invoiceNumber"":""" & txbInv.Text & """}"
+                        If ChkItemSet(itemInfoList.type, i) = 0 Then
+                            jsonText = "{""expectedOutCount"":" & ChkItemSet(itemInfoList.count, i) & ",""serialNumber"":""" & ChkItemSet(itemInfoList.serial, i) & """,""invoiceNumber"":""" & txbInv.Text & """}"
                         Else
-                            jsonText = "{""expectedOutCount"":" & ChkItemSet(2, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
+                            jsonText = "{""expectedOutCount"":" & ChkItemSet(itemInfoList.count, i) & ",""invoiceNumber"":""" & txbInv.Text & """}"
                         End If
                     End If
-                    mesReturn = apiRequest_PUT(jsonText, ChkItemSet(5, i))
+                    mesReturn = apiRequest_PUT(jsonText, ChkItemSet(itemInfoList.id_Serial, i))
                     If mesReturn = "-1" Then
                         MsgBox("MES에 해당 데이터가 존재하지 않습니다. 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                         Return True
@@ -457,28 +457,28 @@ loopChkFail:
 
         ' ProdSelect(1) must contain a space. Without one InStr gives 0, Mid gets length -1 and
         ' throws.
-        preparedDate = Mid(ProdSelect(1), 1, InStr(ProdSelect(1), " ") - 1)
+        preparedDate = Mid(ProdSelect(ProdList.BuyDate), 1, InStr(ProdSelect(ProdList.BuyDate), " ") - 1)
 
         ' A VB string compared to Nothing is also True for "", so an empty value is written as
         ' NULL too.
-        If ProdSelect(2) = Nothing Then           '만약 값이 null 일 경우 db에 null 입력 과정 수행
+        If ProdSelect(ProdList.AccountCode) = Nothing Then           '만약 값이 null 일 경우 db에 null 입력 과정 수행
             AccountCode = "NULL"
         Else
-            AccountCode = "'" & sqlText(ProdSelect(2)) & "'"
+            AccountCode = "'" & sqlText(ProdSelect(ProdList.AccountCode)) & "'"
         End If
-        If ProdSelect(3) = Nothing Then           '만약 값이 null 일 경우 db에 null 입력 과정 수행
+        If ProdSelect(ProdList.AccountName) = Nothing Then           '만약 값이 null 일 경우 db에 null 입력 과정 수행
             Order_ID = "NULL"
         Else
-            Order_ID = "'" & sqlText(ProdSelect(3)) & "'"
+            Order_ID = "'" & sqlText(ProdSelect(ProdList.AccountName)) & "'"
         End If
 
         For i As Integer = 0 To ChkItemSet.GetLength(1) - 1             '제품 click 체크
             ' expectedOutCount here holds the serial list from row 10 and goes into Serial_Number.
             ' An empty value becomes NULL.
-            If ChkItemSet(10, i) = Nothing Then                                '만약 값이 null 일 경우 db에 null 입력 과정 수행
+            If ChkItemSet(itemInfoList.serial, i) = Nothing Then                                '만약 값이 null 일 경우 db에 null 입력 과정 수행
                 expectedOutCount = "NULL"
             Else
-                expectedOutCount = "'" & sqlText(ChkItemSet(10, i)) & "'"
+                expectedOutCount = "'" & sqlText(ChkItemSet(itemInfoList.serial, i)) & "'"
             End If
             ' One row is inserted per item. Orderer_Name and Receiver_Name both receive
             ' ProdSelect(5), and if a later insert fails the earlier rows remain.
@@ -489,11 +489,11 @@ loopChkFail:
                 "Invoice_Number,Packing_Code,Serial_Number,release_state) " &
                 "VALUE(" &
                 "Now(),'" & sqlText(txbMapState.Text) & "','" & sqlText(preparedDate) & "'," &
-                AccountCode & "," & Order_ID & ",'" & sqlText(ProdSelect(4)) &
-                "','" & sqlText(ProdSelect(5)) & "','" & sqlText(ProdSelect(5)) & "','" & sqlText(ProdSelect(6)) &
-                "','" & sqlText(ProdSelect(7)) & "','" & sqlText(ProdSelect(8)) & "','" & nowToday & "'," &
-                "'" & sqlText(ChkItemSet(0, i)) & "','" & sqlText(ChkItemSet(1, i)) & "','" & sqlText(ChkItemSet(2, i)) &
-                "','" & sqlText(ChkItemSet(3, i)) & "','" & sqlText(ChkItemSet(4, i)) &
+                AccountCode & "," & Order_ID & ",'" & sqlText(ProdSelect(ProdList.OrdererCode)) &
+                "','" & sqlText(ProdSelect(ProdList.OrdererName)) & "','" & sqlText(ProdSelect(ProdList.OrdererName)) & "','" & sqlText(ProdSelect(ProdList.phone)) &
+                "','" & sqlText(ProdSelect(ProdList.zip)) & "','" & sqlText(ProdSelect(ProdList.Address)) & "','" & nowToday & "'," &
+                "'" & sqlText(ChkItemSet(itemInfoList.code, i)) & "','" & sqlText(ChkItemSet(itemInfoList.name, i)) & "','" & sqlText(ChkItemSet(itemInfoList.count, i)) &
+                "','" & sqlText(ChkItemSet(itemInfoList.face, i)) & "','" & sqlText(ChkItemSet(itemInfoList.eye, i)) &
                 "','" & sqlText(txbInv.Text) & "','" & sqlText(txbMapPacking.Text) &
                 "'," & expectedOutCount & ",'release')"
             If DBCommand(DBCmd) = False Then
@@ -517,9 +517,9 @@ loopChkFail:
             Dim ser As String = ""
 
             'Insert 값 체크
-            Dim setCode As String = ProdSelect(0) & "/" & cnt + 1                    'Set Code
+            Dim setCode As String = ProdSelect(ProdList.OrderCode) & "/" & cnt + 1                    'Set Code
             ' Keeps the text before the first space, or the whole text where it has none.
-            Dim preparedDate As String = Mid(ProdSelect(1), 1, InStr(ProdSelect(1) & " ", " ") - 1) '날짜만
+            Dim preparedDate As String = Mid(ProdSelect(ProdList.BuyDate), 1, InStr(ProdSelect(ProdList.BuyDate) & " ", " ") - 1) '날짜만
             Dim nowToday As String = Format(Now, "yyyy") & "-" & Format(Now, "MM") & "-" & Format(Now, "dd") 'Release Date
 
             For i As Integer = 0 To datas.GetLength(1) - 1                          '데이터 Insert 진행(DB)
@@ -552,20 +552,20 @@ loopChkFail:
                 End If
 
                 ' Empty serials are skipped. Example: "S1", "", "S2" becomes "S1/S2".
-                If datas(5, i) <> Nothing And datas(5, i) <> String.Empty Then                      '시리얼번호 기입
-                    If ser = String.Empty Then ser = datas(5, i) Else ser = ser & "/" & datas(5, i)
+                If datas(itemInfoList.id_Serial, i) <> Nothing And datas(itemInfoList.id_Serial, i) <> String.Empty Then                      '시리얼번호 기입
+                    If ser = String.Empty Then ser = datas(itemInfoList.id_Serial, i) Else ser = ser & "/" & datas(itemInfoList.id_Serial, i)
                 End If
             Next
 
             ' Without the MES the slip's own rows, one per set, each take one set's shipment.
             If ckbAPIUse.Checked = False Then
                 DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = @day, Invoice_Number = @inv, Packing_Code = @pack, Serial_Number = @ser, release_state = 'release' WHERE Order_Code = @code AND release_state IS NULL LIMIT 1"
-                If DBCommand(DBCmd, New MySqlParameter("@day", nowToday), New MySqlParameter("@inv", datas(6, 0)), New MySqlParameter("@pack", datas(7, 0)), New MySqlParameter("@ser", ser), New MySqlParameter("@code", ProdSelect(0))) = False Then Return True
+                If DBCommand(DBCmd, New MySqlParameter("@day", nowToday), New MySqlParameter("@inv", datas(itemInfoList.invoice_number, 0)), New MySqlParameter("@pack", datas(itemInfoList.packing_code, 0)), New MySqlParameter("@ser", ser), New MySqlParameter("@code", ProdSelect(ProdList.OrderCode))) = False Then Return True
                 Continue For
             End If
 
             'json식 구현
-            jsonText = "{""expectedOutCount"": 1,""serialNumber"":""" & ser & """,""invoiceNumber"":""" & datas(6, 0) & """}"
+            jsonText = "{""expectedOutCount"": 1,""serialNumber"":""" & ser & """,""invoiceNumber"":""" & datas(itemInfoList.invoice_number, 0) & """}"
             ' SetIdCode must be in the same order as mapping_list. Each set is sent with
             ' expectedOutCount 1 and its slip code plus "/" and the 1-based set index, because +
             ' binds before &.
@@ -589,10 +589,10 @@ loopChkFail:
                 Dim mesReturn As String
 
                 For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
-                    If ChkItemSet(10, i) <> String.Empty Then
-                        Dim apiCode As String = ChkItemSet(5, i)
-                        Dim chkInvCode As String = ChkItemSet(8, i)
-                        Dim tempSer As String = ChkItemSet(10, i)
+                    If ChkItemSet(itemInfoList.serial, i) <> String.Empty Then
+                        Dim apiCode As String = ChkItemSet(itemInfoList.id_Serial, i)
+                        Dim chkInvCode As String = ChkItemSet(itemInfoList.pk_Type, i)
+                        Dim tempSer As String = ChkItemSet(itemInfoList.serial, i)
 
                         ' apiCode and tempSer are split in step on "/". Example: codes "11/12"
                         ' with serials "SA/SB" sends SA to 11 and SB to 12. tempSer needs at least
@@ -636,18 +636,18 @@ loopChkFail:
         'updated 2020-03-20
         Dim SerCodeAdd(ChkItemSet.GetLength(1) - 1) As String
         For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
-            SerCodeAdd(i) = ChkItemSet(10, i)
+            SerCodeAdd(i) = ChkItemSet(itemInfoList.serial, i)
         Next
 
         For ag As Integer = 0 To apiItemSet.GetLength(1) - 1                            'Step 1 상태 비교 api 관리시 하나로
             For co As Integer = 0 To ChkItemSet.GetLength(1) - 1                        'Step 2 전표 번호로 비교
                 ' Items are matched by item code first. Otherwise, if the memo in row 8 contains
                 ' the API item code, they match only when row 9 is 0.
-                If apiItemSet(0, ag) = ChkItemSet(0, co) Then
+                If apiItemSet(itemInfoList.code, ag) = ChkItemSet(itemInfoList.code, co) Then
                     SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), CShort(co), CShort(ag))                 'Step 3 Ser 작업 수행
                 Else                                                                    '메모로 비교 후 ser 작업
-                    If InStr(ChkItemSet(8, co), apiItemSet(0, ag)) > 0 Then             'Step 1) memo 비교
-                        If ChkItemSet(9, co) = 0 Then                                   'Step 2) apiSer, 확인 후 등록
+                    If InStr(ChkItemSet(itemInfoList.pk_Type, co), apiItemSet(itemInfoList.code, ag)) > 0 Then             'Step 1) memo 비교
+                        If ChkItemSet(itemInfoList.type, co) = 0 Then                                   'Step 2) apiSer, 확인 후 등록
                             SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), CShort(co), CShort(ag))
                         End If
                     End If
@@ -663,28 +663,28 @@ loopChkFail:
     ''' </summary>
     Private Function apiItemReg(serStr As String, chkNum As Short, apiNum As Short) As String
         'Step 2 상태 체크 후 해당 제품이라면 빈자리에 시리얼 번호 등록
-        If ChkItemSet(9, chkNum) = 0 Then
-            Dim SpCount As Short = CShort(UBound(Split(ChkItemSet(10, chkNum), "/")))
+        If ChkItemSet(itemInfoList.type, chkNum) = 0 Then
+            Dim SpCount As Short = CShort(UBound(Split(ChkItemSet(itemInfoList.serial, chkNum), "/")))
 
             ' Row 9 of apiItemSet is set to "0" when serials were attached and "1" when they were
             ' not. mesDataReg sends serialNumber only for "0".
-            apiItemSet(9, apiNum) = "0"                                                                  'SerCode 여부 체크
+            apiItemSet(itemInfoList.type, apiNum) = "0"                                                                  'SerCode 여부 체크
 
-            For p As Double = 0 To apiItemSet(2, apiNum) - 1                                             'Loop Count : 갯수만큼 loop
+            For p As Double = 0 To apiItemSet(itemInfoList.count, apiNum) - 1                                             'Loop Count : 갯수만큼 loop
                 ' When p equals the number of "/" in this item's own serial list, the whole
                 ' remaining serStr is appended at once. On every other pass serStr must still
                 ' contain "/", because otherwise InStr gives 0 and Mid gets length -1 and throws.
                 If p = SpCount Then
-                    If apiItemSet(10, apiNum) = String.Empty Then apiItemSet(10, apiNum) = serStr Else apiItemSet(10, apiNum) = apiItemSet(10, apiNum) & "/" & serStr
+                    If apiItemSet(itemInfoList.serial, apiNum) = String.Empty Then apiItemSet(itemInfoList.serial, apiNum) = serStr Else apiItemSet(itemInfoList.serial, apiNum) = apiItemSet(itemInfoList.serial, apiNum) & "/" & serStr
                 Else                                                                                    '이후 ser 뽑음.
                     Dim serCodeNum As String = Mid(serStr, 1, InStr(serStr, "/") - 1)
                     serStr = Mid(serStr, InStr(serStr, "/") + 1, serStr.Length)
 
-                    If apiItemSet(10, apiNum) = String.Empty Then apiItemSet(10, apiNum) = serCodeNum Else apiItemSet(10, apiNum) = apiItemSet(10, apiNum) & "/" & serCodeNum
+                    If apiItemSet(itemInfoList.serial, apiNum) = String.Empty Then apiItemSet(itemInfoList.serial, apiNum) = serCodeNum Else apiItemSet(itemInfoList.serial, apiNum) = apiItemSet(itemInfoList.serial, apiNum) & "/" & serCodeNum
                 End If
             Next
         Else
-            apiItemSet(9, apiNum) = "1"
+            apiItemSet(itemInfoList.type, apiNum) = "1"
         End If
 
         ' Nothing compares equal to String.Empty here, so a Nothing remainder comes back as an
@@ -701,7 +701,7 @@ loopChkFail:
         For i As Integer = 0 To ChkItemSet.GetLength(1) - 1             '제품 click 체크
             ' Every row of this slip with the item code is updated, and release_state is set to
             ' release.
-            DBCmd = "UPDATE " & mysqlAddress.applyOrderDB & " SET Shipment_Date = '" & nowToday & "', Invoice_Number = '" & sqlText(txbInv.Text) & "', release_state = 'release' WHERE Order_Code = '" & sqlText(txbMapState.Text) & "' AND Item_Code = '" & sqlText(ChkItemSet(0, i)) & "'"
+            DBCmd = "UPDATE " & mysqlAddress.applyOrderDB & " SET Shipment_Date = '" & nowToday & "', Invoice_Number = '" & sqlText(txbInv.Text) & "', release_state = 'release' WHERE Order_Code = '" & sqlText(txbMapState.Text) & "' AND Item_Code = '" & sqlText(ChkItemSet(itemInfoList.code, i)) & "'"
             If DBCommand(DBCmd) = False Then
                 MsgBox("데이터베이스에 없는 제품이 포함되어 있습니다.", MsgBoxStyle.Critical)
                 Return True

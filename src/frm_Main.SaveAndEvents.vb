@@ -26,7 +26,7 @@ Partial Public Class frm_Main
         If (setCodeUse = True) Then
             If (setCodeInsert() = True) Then
                 For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
-                    DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(0, i)) & "'"
+                    DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(itemInfoList.code, i)) & "'"
                     Dim existCount As String = DBQueryScalar(DBCmd)
                     ' The text "False" is treated as a failed count query.
                     If (existCount = "False") Then
@@ -36,18 +36,18 @@ Partial Public Class frm_Main
 
                     ' In VB a string compares equal to Nothing when it is empty, so both a missing
                     ' and an empty serial are stored as SQL NULL.
-                    If (ChkItemSet(10, i) = Nothing) Then
+                    If (ChkItemSet(itemInfoList.serial, i) = Nothing) Then
                         SerialNum = "NULL"
                     Else
-                        SerialNum = "'" & SqlText(ChkItemSet(10, i)) & "'"
+                        SerialNum = "'" & SqlText(ChkItemSet(itemInfoList.serial, i)) & "'"
                     End If
 
                     ' The count decides, per component item, whether a new row is inserted or the
                     ' existing one updated.
                     If (existCount = 0) Then
-                        DBCmd = "INSERT INTO " & applyOrderDB & "(DATETIME,Order_Code,DATE,Account_Code,Account_Name,Charge_Code,Warehouse,Orderer_Code,Orderer_Name,Country,Receiver_Name,Phone_Number,ZipCode,Address,Refer,Shipment_Date,Item_Code,Item_Name,Item_Count,Apply_Face,Apply_Eye,Invoice_Number,Packing_Code,Serial_Number,release_state) VALUE(Now(),'" & SqlText(txbMapState.Text) & "'," & defaultData(0) & "," & defaultData(1) & "," & defaultData(2) & "," & defaultData(3) & "," & defaultData(4) & "," & defaultData(5) & "," & defaultData(6) & "," & defaultData(7) & "," & defaultData(8) & "," & defaultData(9) & "," & defaultData(10) & "," & defaultData(11) & "," & defaultData(12) & ",'" & SqlText(nowToday) & "','" & SqlText(ChkItemSet(0, i)) & "','" & SqlText(ChkItemSet(1, i)) & "','" & SqlText(ChkItemSet(2, i)) & "','" & SqlText(ChkItemSet(3, i)) & "','" & SqlText(ChkItemSet(4, i)) & "','" & SqlText(txbInv.Text) & "','" & SqlText(txbMapPacking.Text) & "'," & SerialNum & ",'release'" & ")"
+                        DBCmd = "INSERT INTO " & applyOrderDB & "(DATETIME,Order_Code,DATE,Account_Code,Account_Name,Charge_Code,Warehouse,Orderer_Code,Orderer_Name,Country,Receiver_Name,Phone_Number,ZipCode,Address,Refer,Shipment_Date,Item_Code,Item_Name,Item_Count,Apply_Face,Apply_Eye,Invoice_Number,Packing_Code,Serial_Number,release_state) VALUE(Now(),'" & SqlText(txbMapState.Text) & "'," & defaultData(defaultList.regDate) & "," & defaultData(defaultList.accCode) & "," & defaultData(defaultList.accName) & "," & defaultData(defaultList.chrCode) & "," & defaultData(defaultList.warehouse) & "," & defaultData(defaultList.ordCode) & "," & defaultData(defaultList.ordName) & "," & defaultData(defaultList.country) & "," & defaultData(defaultList.recName) & "," & defaultData(defaultList.phone) & "," & defaultData(defaultList.zip) & "," & defaultData(defaultList.address) & "," & defaultData(defaultList.refer) & ",'" & SqlText(nowToday) & "','" & SqlText(ChkItemSet(itemInfoList.code, i)) & "','" & SqlText(ChkItemSet(itemInfoList.name, i)) & "','" & SqlText(ChkItemSet(itemInfoList.count, i)) & "','" & SqlText(ChkItemSet(itemInfoList.face, i)) & "','" & SqlText(ChkItemSet(itemInfoList.eye, i)) & "','" & SqlText(txbInv.Text) & "','" & SqlText(txbMapPacking.Text) & "'," & SerialNum & ",'release'" & ")"
                     Else
-                        DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = '" & SqlText(nowToday) & "', Item_Count = '" & SqlText(ChkItemSet(2, i)) & "', Invoice_Number = '" & SqlText(txbInv.Text) & "', Packing_Code= '" & SqlText(txbMapPacking.Text) & "',Serial_Number= " & SerialNum & ",release_state='release'" & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(0, i)) & "'"
+                        DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = '" & SqlText(nowToday) & "', Item_Count = '" & SqlText(ChkItemSet(itemInfoList.count, i)) & "', Invoice_Number = '" & SqlText(txbInv.Text) & "', Packing_Code= '" & SqlText(txbMapPacking.Text) & "',Serial_Number= " & SerialNum & ",release_state='release'" & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(itemInfoList.code, i)) & "'"
                     End If
 
                     If DBCommand(DBCmd) = False Then
@@ -70,13 +70,13 @@ Partial Public Class frm_Main
             ' Without a set code, rows are only updated, never inserted, and Item_Count keeps its
             ' stored value.
             For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
-                If (ChkItemSet(10, i) = Nothing) Then
+                If (ChkItemSet(itemInfoList.serial, i) = Nothing) Then
                     SerialNum = "NULL"
                 Else
-                    SerialNum = "'" & SqlText(ChkItemSet(10, i)) & "'"
+                    SerialNum = "'" & SqlText(ChkItemSet(itemInfoList.serial, i)) & "'"
                 End If
 
-                DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = '" & SqlText(nowToday) & "', Invoice_Number = '" & SqlText(txbInv.Text) & "', Packing_Code = '" & SqlText(txbMapPacking.Text) & "', Serial_Number = " & SerialNum & ", release_state = 'release'" & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(0, i)) & "'"
+                DBCmd = "UPDATE " & applyOrderDB & " SET Shipment_Date = '" & SqlText(nowToday) & "', Invoice_Number = '" & SqlText(txbInv.Text) & "', Packing_Code = '" & SqlText(txbMapPacking.Text) & "', Serial_Number = " & SerialNum & ", release_state = 'release'" & " WHERE Order_Code = '" & SqlText(txbMapState.Text) & "'" & " AND Item_Code = '" & SqlText(ChkItemSet(itemInfoList.code, i)) & "'"
                 If DBCommand(DBCmd) = False Then
                     MsgBox("데이터베이스에 없는 제품이 포함되어 있습니다.", MsgBoxStyle.Critical)
                     Return True
@@ -140,8 +140,8 @@ Partial Public Class frm_Main
                         ' k loop. A packed code such as "A/B/C" gives chkItemCnt = 2: j=0 takes
                         ' "A" and leaves "B/C", j=1 takes "B", and j=2 takes the remaining "C"
                         ' whole.
-                        Dim cutData As String = packItemSet(0, i)
-                        Dim chkItemCnt As Short = UBound(Split(packItemSet(0, i), "/"))
+                        Dim cutData As String = packItemSet(itemInfoList.code, i)
+                        Dim chkItemCnt As Short = UBound(Split(packItemSet(itemInfoList.code, i), "/"))
                         For j As Integer = 0 To chkItemCnt 'j는 주문서 한 줄에 대한 루프
                             If (j = chkItemCnt) Then
                                 chkMid = Mid(cutData, 1, cutData.Length)
@@ -150,16 +150,16 @@ Partial Public Class frm_Main
                                 cutData = Mid(cutData, InStr(cutData, "/") + 1, cutData.Length)
                             End If
 
-                            If (chkMid = ChkItemSet(0, k) And Not taken(k)) Then
-                                If (ChkItemSet(2, k) = packItemSet(2, i)) Then
-                                    If (ChkItemSet(3, k) = packItemSet(3, i)) Then
-                                        If (ChkItemSet(4, k) = packItemSet(4, i)) Then
+                            If (chkMid = ChkItemSet(itemInfoList.code, k) And Not taken(k)) Then
+                                If (ChkItemSet(itemInfoList.count, k) = packItemSet(itemInfoList.count, i)) Then
+                                    If (ChkItemSet(itemInfoList.face, k) = packItemSet(itemInfoList.face, i)) Then
+                                        If (ChkItemSet(itemInfoList.eye, k) = packItemSet(itemInfoList.eye, i)) Then
                                             ' A match copies the packed row's field 8 and serial
                                             ' (field 5) into the order row, and dbSave later
                                             ' writes field 10 as Serial_Number. Each order row
                                             ' takes one packed row.
-                                            ChkItemSet(9, k) = packItemSet(8, i)
-                                            ChkItemSet(10, k) = packItemSet(5, i)
+                                            ChkItemSet(itemInfoList.type, k) = packItemSet(itemInfoList.pk_Type, i)
+                                            ChkItemSet(itemInfoList.serial, k) = packItemSet(itemInfoList.id_Serial, i)
                                             taken(k) = True
                                             chkCheck = True
                                             Exit For
@@ -186,7 +186,7 @@ Partial Public Class frm_Main
                 Return False
             Else
                 For i As Integer = 0 To packItemSet.GetLength(1) - 1
-                    txbArrayList(i, 1).BackColor = Color.Red
+                    txbArrayList(i, txbList.Count).BackColor = Color.Red
                 Next
                 gbMapPkInfo.BackColor = Color.Red
                 MsgBox("전체 수량이 맞지 않습니다.", MsgBoxStyle.Critical)
@@ -194,7 +194,7 @@ Partial Public Class frm_Main
             End If
         Else
             For i As Integer = 0 To packItemSet.GetLength(1) - 1
-                txbArrayList(i, 1).BackColor = Color.Red
+                txbArrayList(i, txbList.Count).BackColor = Color.Red
             Next
             gbMapPkInfo.BackColor = Color.Red
             MsgBox("항목 개수가 맞지 않습니다.", MsgBoxStyle.Critical)
@@ -208,7 +208,7 @@ Partial Public Class frm_Main
         Dim loopCount As Integer = 0
 
         txbNameValue(i)
-        If (i = 0) Then
+        If (i = funcList.search) Then
             compareValue = 6
             ' Panel 0 has six fixed controls plus six per row (four where ModifyListSwitch left out
             ' the buttons), and the other panels have four per row. Example: 18 controls on panel 0
@@ -233,18 +233,18 @@ Partial Public Class frm_Main
         ' Each row's boxes are named prefix plus row number, so row 2 is found as txbSetName(k) &
         ' "2". Disposing a control also removes it from the panel.
         For i As Integer = txbCount - 1 To 0 Step -1
-            If (setType = 0 And Not ModifyListSwitch) Then
-                setpanel.Controls(txbSetName(0) & i).Dispose()
-                setpanel.Controls(txbSetName(1) & i).Dispose()
-                setpanel.Controls(txbSetName(2) & i).Dispose()
-                setpanel.Controls(txbSetName(3) & i).Dispose()
-                setpanel.Controls(txbSetName(4) & i).Dispose()
-                setpanel.Controls(txbSetName(5) & i).Dispose()
+            If (setType = funcList.search And Not ModifyListSwitch) Then
+                setpanel.Controls(txbSetName(txbList.Name) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Count) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Face) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Eye) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Modify) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Remove) & i).Dispose()
             Else
-                setpanel.Controls(txbSetName(0) & i).Dispose()
-                setpanel.Controls(txbSetName(1) & i).Dispose()
-                setpanel.Controls(txbSetName(2) & i).Dispose()
-                setpanel.Controls(txbSetName(3) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Name) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Count) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Face) & i).Dispose()
+                setpanel.Controls(txbSetName(txbList.Eye) & i).Dispose()
             End If
         Next
     End Sub

@@ -149,42 +149,42 @@ Partial Public Class frm_Main
     ''' type changes.
     ''' </summary>
     Private Sub DataSetting()
-        txbNameValue(0) '' txbList name setting.
+        txbNameValue(funcList.search) '' txbList name setting.
 
         '' Product recoding setting.
-        prodInfoWidth(4) = "95"
-        prodInfoWidth(5) = "95"
-        prodInfoRow(4) = "1029"
-        prodInfoRow(5) = "1131"
-        txbSetName(4) = "btnModify"
-        txbSetName(5) = "btnRemove"
+        prodInfoWidth(txbList.Modify) = "95"
+        prodInfoWidth(txbList.Remove) = "95"
+        prodInfoRow(txbList.Modify) = "1029"
+        prodInfoRow(txbList.Remove) = "1131"
+        txbSetName(txbList.Modify) = "btnModify"
+        txbSetName(txbList.Remove) = "btnRemove"
         ' A state code must start with these prefixes. Its first seven characters are compared to
         ' slot 0 and its first three to slot 1.
-        firstState(0) = "E040221"
-        firstState(1) = "ORD"
-        setPanel(0) = pnProdInfo
-        setPanel(1) = pnMapStProd
-        setPanel(2) = pnMapPkProd
-        setPanel(3) = pnMsStProd
-        setPanel(4) = pnMsPkProd
+        firstState(firstStateList.ERP) = "E040221"
+        firstState(firstStateList.MES) = "ORD"
+        setPanel(funcList.search) = pnProdInfo
+        setPanel(funcList.mapstate) = pnMapStProd
+        setPanel(funcList.mappack) = pnMapPkProd
+        setPanel(funcList.msstate) = pnMsStProd
+        setPanel(funcList.mspack) = pnMsPkProd
 
-        apiCommand(0) = "data"
-        apiCommand(1) = "rows"
-        apiCommand(2) = "id"
-        apiCommand(3) = "expectedOutCount"
-        apiCommand(4) = "createdAt"
-        apiCommand(5) = "Partner"
-        apiCommand(6) = "code"
-        apiCommand(7) = "name"
-        apiCommand(8) = "OrderDetail"
-        apiCommand(9) = "OrderSheet"
-        apiCommand(10) = "customerId"
-        apiCommand(11) = "receiverName"
-        apiCommand(12) = "receiverPhoneNumber"
-        apiCommand(13) = "receiverZipCode"
-        apiCommand(14) = "receiverAddress"
-        apiCommand(15) = "Item"
-        apiCommand(16) = "state"
+        apiCommand(parsingCode.data) = "data"
+        apiCommand(parsingCode.row) = "rows"
+        apiCommand(parsingCode.id) = "id"
+        apiCommand(parsingCode.itemcount) = "expectedOutCount"
+        apiCommand(parsingCode.regDate) = "createdAt"
+        apiCommand(parsingCode.accuount) = "Partner"
+        apiCommand(parsingCode.code) = "code"
+        apiCommand(parsingCode.name) = "name"
+        apiCommand(parsingCode.orderDetail) = "OrderDetail"
+        apiCommand(parsingCode.orderSheet) = "OrderSheet"
+        apiCommand(parsingCode.ordererCode) = "customerId"
+        apiCommand(parsingCode.ordererName) = "receiverName"
+        apiCommand(parsingCode.phone) = "receiverPhoneNumber"
+        apiCommand(parsingCode.zip) = "receiverZipCode"
+        apiCommand(parsingCode.address) = "receiverAddress"
+        apiCommand(parsingCode.item) = "Item"
+        apiCommand(parsingCode.state) = "state"
 
     End Sub
 
@@ -204,71 +204,71 @@ Partial Public Class frm_Main
             loopCount += 1
         End While
         Select Case valueType
-            Case 0 '' This is parts for mapping or searching.
-                txbSetName(0) = "txbProdName"
-                txbSetName(1) = "txbProdCount"
-                txbSetName(2) = "txbProdFace"
-                txbSetName(3) = "txbProdEye"
-                prodInfoWidth(0) = "660"
-                prodInfoWidth(1) = "80"
-                prodInfoWidth(2) = "118"
-                prodInfoWidth(3) = "131"
-                prodInfoRow(0) = "20"
-                prodInfoRow(1) = "685"
-                prodInfoRow(2) = "769"
-                prodInfoRow(3) = "891"
-            Case 1 '' order row data 1
-                txbSetName(0) = "txbMapName"
-                txbSetName(1) = "txbMapCount"
-                txbSetName(2) = "txbMapFace"
-                txbSetName(3) = "txbMapEye"
-                prodInfoWidth(0) = "564"
-                prodInfoWidth(1) = "106"
-                prodInfoWidth(2) = "110"
-                prodInfoWidth(3) = "110"
-                prodInfoRow(0) = "15"
-                prodInfoRow(1) = "585"
-                prodInfoRow(2) = "695"
-                prodInfoRow(3) = "810"
-            Case 2 '' pack row data 1
-                txbSetName(0) = "txbPackName"
-                txbSetName(1) = "txbPackCount"
-                txbSetName(2) = "txbPackFace"
-                txbSetName(3) = "txbPackEye"
-                prodInfoWidth(0) = "564"
-                prodInfoWidth(1) = "106"
-                prodInfoWidth(2) = "110"
-                prodInfoWidth(3) = "110"
-                prodInfoRow(0) = "15"
-                prodInfoRow(1) = "585"
-                prodInfoRow(2) = "695"
-                prodInfoRow(3) = "810"
-            Case 3 '' order row data 2
-                txbSetName(0) = "txbMsStName"
-                txbSetName(1) = "txbMsStCount"
-                txbSetName(2) = "txbMsStFace"
-                txbSetName(3) = "txbMsStEye"
-                prodInfoWidth(0) = "564"
-                prodInfoWidth(1) = "106"
-                prodInfoWidth(2) = "110"
-                prodInfoWidth(3) = "110"
-                prodInfoRow(0) = "15"
-                prodInfoRow(1) = "585"
-                prodInfoRow(2) = "695"
-                prodInfoRow(3) = "810"
-            Case 4 '' pack row data 2
-                txbSetName(0) = "txbMsPkName"
-                txbSetName(1) = "txbMsPkCount"
-                txbSetName(2) = "txbMsPkFace"
-                txbSetName(3) = "txbMsPkEye"
-                prodInfoWidth(0) = "564"
-                prodInfoWidth(1) = "106"
-                prodInfoWidth(2) = "110"
-                prodInfoWidth(3) = "110"
-                prodInfoRow(0) = "15"
-                prodInfoRow(1) = "585"
-                prodInfoRow(2) = "695"
-                prodInfoRow(3) = "810"
+            Case funcList.search '' This is parts for mapping or searching.
+                txbSetName(txbList.Name) = "txbProdName"
+                txbSetName(txbList.Count) = "txbProdCount"
+                txbSetName(txbList.Face) = "txbProdFace"
+                txbSetName(txbList.Eye) = "txbProdEye"
+                prodInfoWidth(txbList.Name) = "660"
+                prodInfoWidth(txbList.Count) = "80"
+                prodInfoWidth(txbList.Face) = "118"
+                prodInfoWidth(txbList.Eye) = "131"
+                prodInfoRow(txbList.Name) = "20"
+                prodInfoRow(txbList.Count) = "685"
+                prodInfoRow(txbList.Face) = "769"
+                prodInfoRow(txbList.Eye) = "891"
+            Case funcList.mapstate '' order row data 1
+                txbSetName(txbList.Name) = "txbMapName"
+                txbSetName(txbList.Count) = "txbMapCount"
+                txbSetName(txbList.Face) = "txbMapFace"
+                txbSetName(txbList.Eye) = "txbMapEye"
+                prodInfoWidth(txbList.Name) = "564"
+                prodInfoWidth(txbList.Count) = "106"
+                prodInfoWidth(txbList.Face) = "110"
+                prodInfoWidth(txbList.Eye) = "110"
+                prodInfoRow(txbList.Name) = "15"
+                prodInfoRow(txbList.Count) = "585"
+                prodInfoRow(txbList.Face) = "695"
+                prodInfoRow(txbList.Eye) = "810"
+            Case funcList.mappack '' pack row data 1
+                txbSetName(txbList.Name) = "txbPackName"
+                txbSetName(txbList.Count) = "txbPackCount"
+                txbSetName(txbList.Face) = "txbPackFace"
+                txbSetName(txbList.Eye) = "txbPackEye"
+                prodInfoWidth(txbList.Name) = "564"
+                prodInfoWidth(txbList.Count) = "106"
+                prodInfoWidth(txbList.Face) = "110"
+                prodInfoWidth(txbList.Eye) = "110"
+                prodInfoRow(txbList.Name) = "15"
+                prodInfoRow(txbList.Count) = "585"
+                prodInfoRow(txbList.Face) = "695"
+                prodInfoRow(txbList.Eye) = "810"
+            Case funcList.msstate '' order row data 2
+                txbSetName(txbList.Name) = "txbMsStName"
+                txbSetName(txbList.Count) = "txbMsStCount"
+                txbSetName(txbList.Face) = "txbMsStFace"
+                txbSetName(txbList.Eye) = "txbMsStEye"
+                prodInfoWidth(txbList.Name) = "564"
+                prodInfoWidth(txbList.Count) = "106"
+                prodInfoWidth(txbList.Face) = "110"
+                prodInfoWidth(txbList.Eye) = "110"
+                prodInfoRow(txbList.Name) = "15"
+                prodInfoRow(txbList.Count) = "585"
+                prodInfoRow(txbList.Face) = "695"
+                prodInfoRow(txbList.Eye) = "810"
+            Case funcList.mspack '' pack row data 2
+                txbSetName(txbList.Name) = "txbMsPkName"
+                txbSetName(txbList.Count) = "txbMsPkCount"
+                txbSetName(txbList.Face) = "txbMsPkFace"
+                txbSetName(txbList.Eye) = "txbMsPkEye"
+                prodInfoWidth(txbList.Name) = "564"
+                prodInfoWidth(txbList.Count) = "106"
+                prodInfoWidth(txbList.Face) = "110"
+                prodInfoWidth(txbList.Eye) = "110"
+                prodInfoRow(txbList.Name) = "15"
+                prodInfoRow(txbList.Count) = "585"
+                prodInfoRow(txbList.Face) = "695"
+                prodInfoRow(txbList.Eye) = "810"
         End Select
     End Sub
 
@@ -369,8 +369,8 @@ Partial Public Class frm_Main
         stateSuccess = False
         packSuccess = False
         invSuccess = False
-        StateTxbClear(3)
-        StateTxbClear(4)
+        StateTxbClear(funcList.msstate)
+        StateTxbClear(funcList.mspack)
         MassTxbReset()
         compareValueClean()
     End Sub
@@ -413,14 +413,14 @@ Partial Public Class frm_Main
     ''' shows, so the labels read 00:00:00 and 0.
     ''' </summary>
     Private Sub MassResetEx()
-        StateTxbClear(3)
-        StateTxbClear(4)
+        StateTxbClear(funcList.msstate)
+        StateTxbClear(funcList.mspack)
         MassValueClear()
         MassTxbClear()
     End Sub
 
     Private Sub MassPackReset()
-        StateTxbClear(4)
+        StateTxbClear(funcList.mspack)
         ' A new array is assigned here because mapping_list holds references to earlier
         ' packItemSet arrays.
         packItemSet = New String(0, 0) {}
@@ -491,7 +491,7 @@ Partial Public Class frm_Main
             End If
 
             ' Labels of 10 to 14 characters, inclusive, are accepted.
-            If codeData.Length < 10 Or codeData.Length > 14 Then
+            If codeData.Length < StoreLimitCount Or codeData.Length > StoreLimitMax Then
                 MsgBox("양식에 맞지 않는 입고번호입니다.", 48)
                 Return False
             End If
@@ -514,8 +514,8 @@ Partial Public Class frm_Main
             ' Rows 6 and 7 of every item column receive the label and the pack code, so
             ' packItemSet needs at least 8 rows in its first dimension.
             For i = 0 To packItemSet.GetLength(1) - 1
-                packItemSet(6, i) = codeData
-                packItemSet(7, i) = txbMsPacking.Text
+                packItemSet(itemInfoList.invoice_number, i) = codeData
+                packItemSet(itemInfoList.packing_code, i) = txbMsPacking.Text
 
             Next
             ' The list stores a reference to this array, not a copy. Later writes into the same
@@ -535,7 +535,7 @@ Partial Public Class frm_Main
 
         Else
             '' A code of 12 characters is a packing code, any other code is a state code.
-            If codeData.Length = 12 Then '''Mass packing.
+            If codeData.Length = packingLength Then '''Mass packing.
                 ' Clearing happens before the state check, so a rejected pack code still wipes the
                 ' previous pack list.
                 MassPackReset()
@@ -573,7 +573,7 @@ Partial Public Class frm_Main
                 txbMsPacking.Text = codeData
 
                 ' Passing False builds the pack list from packItemSet.
-                If massListSetting(pnMsPkProd, 4, False) = True Then
+                If massListSetting(pnMsPkProd, funcList.mspack, False) = True Then
                     Return False
                 End If
                 gbMapPkInfo.BackColor = Color.ForestGreen
@@ -583,8 +583,8 @@ Partial Public Class frm_Main
             Else ''state 라벨 스캔시 동일 제품 bundle check. if true then mapst function will be started else reject.
                 gbMsState.Text = "■ 출하지시서 정보"
                 ' Any code without one of the two prefixes is rejected.
-                If Mid(codeData, 1, 7) = firstState(0) Or _
-                    Mid(codeData, 1, 3) = firstState(1) Then
+                If Mid(codeData, 1, 7) = firstState(firstStateList.ERP) Or _
+                    Mid(codeData, 1, 3) = firstState(firstStateList.MES) Then
 
                     ' A new state scan restarts the shipment: the running count, the work count, the
                     ' accepted pack and the collected packs are dropped before any lookup.
@@ -638,15 +638,15 @@ Partial Public Class frm_Main
 
 
                     ' The state list is built from ChkItemSet as PKCodeSearch left it.
-                    If massListSetting(pnMsStProd, 3, True) = True Then
+                    If massListSetting(pnMsStProd, funcList.msstate, True) = True Then
                         Return False
                     End If
 
-                    txbMsState.Text = ProdSelect(0)
-                    txbMsDate.Text = ProdSelect(1)
-                    txbMsOrder.Text = ProdSelect(5)
-                    txbMsAccount.Text = ProdSelect(3)
-                    txbMsRefer.Text = ProdSelect(9)
+                    txbMsState.Text = ProdSelect(ProdList.OrderCode)
+                    txbMsDate.Text = ProdSelect(ProdList.BuyDate)
+                    txbMsOrder.Text = ProdSelect(ProdList.OrdererName)
+                    txbMsAccount.Text = ProdSelect(ProdList.AccountName)
+                    txbMsRefer.Text = ProdSelect(ProdList.Refer)
                     gbMapStInfo.BackColor = Color.ForestGreen
 
                     'time setting
@@ -667,7 +667,7 @@ Partial Public Class frm_Main
                 Else
                     ' The accepted packing code joins column 5, where SerialCheck finds it when it is
                     ' scanned again as a packing or as a label.
-                    ChkItemSet(5, 0) &= "/" & txbMsPacking.Text
+                    ChkItemSet(itemInfoList.id_Serial, 0) &= "/" & txbMsPacking.Text
                     fullSuccess = True
                 End If
             End If
@@ -738,11 +738,11 @@ Partial Public Class frm_Main
         Dim orderSet(,) As String = ChkItemSet
         Dim rows As New List(Of String())
         For i = 0 To orderSet.GetLength(1) - 1
-            If Mid(orderSet(0, i), 1, 2) = "PK" Then
-                SetPKCode = orderSet(0, i)
+            If Mid(orderSet(itemInfoList.code, i), 1, 2) = "PK" Then
+                SetPKCode = orderSet(itemInfoList.code, i)
                 If PKCodeSearch() = True Then Return True
                 For p = 0 To ChkItemSet.GetLength(1) - 1
-                    rows.Add({ChkItemSet(0, p), ChkItemSet(1, p), ChkItemSet(2, p) * orderSet(2, i), ChkItemSet(3, p), ChkItemSet(4, p), Nothing, Nothing, Nothing, SetPKCode})
+                    rows.Add({ChkItemSet(itemInfoList.code, p), ChkItemSet(itemInfoList.name, p), ChkItemSet(itemInfoList.count, p) * orderSet(itemInfoList.count, i), ChkItemSet(itemInfoList.face, p), ChkItemSet(itemInfoList.eye, p), Nothing, Nothing, Nothing, SetPKCode})
                 Next
                 setCodeUse = True
             Else
@@ -771,15 +771,15 @@ Partial Public Class frm_Main
         SetIdCode = New Integer(ChkItemSet.GetLength(1) - 1) {}
         For i = 0 To ChkItemSet.GetLength(1) - 1
             If i = 0 Then
-                SetPKCode = ChkItemSet(0, i)
+                SetPKCode = ChkItemSet(itemInfoList.code, i)
             Else
                 '''서로 값이 다르면 사용할 수 없기 때문에 return True.
-                If SetPKCode <> ChkItemSet(0, i) Then
+                If SetPKCode <> ChkItemSet(itemInfoList.code, i) Then
                     MsgBox("서로 다른 세트 코드가 존재합니다. 확인하여 주십시오.", 16)
                     Return True
                 End If
             End If
-            SetIdCode(i) = ChkItemSet(5, i)
+            SetIdCode(i) = ChkItemSet(itemInfoList.id_Serial, i)
 
         Next
         gbMsState.Text = "■ 출하지시서 정보 : " & SetPKCode
@@ -801,7 +801,7 @@ Partial Public Class frm_Main
         '''Serial check
         If stateSuccess = True Then
             For i = 0 To ChkItemSet.GetLength(1) - 1
-                If InStr(ChkItemSet(5, i), codeData) > 0 Then
+                If InStr(ChkItemSet(itemInfoList.id_Serial, i), codeData) > 0 Then
                     MsgBox("중복값이 존재합니다.", 48)
                     Return True '데이터가 존재
                 End If
@@ -957,7 +957,7 @@ Partial Public Class frm_Main
 
             If type = True Then
                 loopCnt = (ChkItemSet.GetLength(1) - 1)
-                StateTxbClear(3) '''loop count 체크 : stateSet.GetLength(1) - 1
+                StateTxbClear(funcList.msstate) '''loop count 체크 : stateSet.GetLength(1) - 1
 
                 setCount = 3
 
@@ -968,7 +968,7 @@ Partial Public Class frm_Main
 
             Else
                 loopCnt = (packItemSet.GetLength(1) - 1)
-                StateTxbClear(4)
+                StateTxbClear(funcList.mspack)
 
                 setCount = 3
             End If
@@ -978,14 +978,14 @@ Partial Public Class frm_Main
                     ' Rows start at y 3. Each later row moves down 44 (39 high plus a 5 gap) when
                     ' its first column is placed, so row 2 sits at 91.
                     If i = 0 Then
-                        loopStart = 3
+                        loopStart = prodMapStartCol
                     Else
-                        If j = 0 Then loopStart = loopStart + 39 + 5
+                        If j = 0 Then loopStart = loopStart + prodMapHeight + maplocplus
                     End If
                     txb.Name = txbSetName(j) & i
                     pntype.Controls.Add(txb)
                     txb.Font = New System.Drawing.Font("함초롱바탕", 18, FontStyle.Bold)
-                    txb.Size = New System.Drawing.Size(prodInfoWidth(j), 39)
+                    txb.Size = New System.Drawing.Size(prodInfoWidth(j), prodMapHeight)
 
                     txb.Location = New Point(prodInfoRow(j), loopStart)
                     '텍스트 박스 높이는 39, 간격은 5.
@@ -997,10 +997,10 @@ Partial Public Class frm_Main
                         txbArrayList(i, j) = txb
                         '''코드명: txmProdName0, txbProdName1
 
-                        If j = 2 Then stateFullCount += ChkItemSet(2, i)
+                        If j = 2 Then stateFullCount += ChkItemSet(itemInfoList.count, i)
                     Else '''pack용
                         txb.Text = packItemSet(j + 1, i)
-                        If j = 2 Then packFullCount += packItemSet(2, i)
+                        If j = 2 Then packFullCount += packItemSet(itemInfoList.count, i)
                     End If
 
                     txb.ReadOnly = True

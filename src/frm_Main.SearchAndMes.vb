@@ -25,11 +25,11 @@ Partial Public Class frm_Main
                     Dim tmpProdCode As String
 
                     '/ 구분자로 구분 명으로 시작 제목과 수못 저장
-                    Dim cutData As String = packItemSet(0, packCnt)
+                    Dim cutData As String = packItemSet(itemInfoList.code, packCnt)
                     ' A packed code may hold several codes joined by "/". For "A/B/C" UBound is 2,
                     ' and the loop tries "A", then "B", then the remainder "C" against the
                     ' expected code.
-                    Dim slashCount As Int16 = UBound(Split(packItemSet(0, packCnt), "/"))
+                    Dim slashCount As Int16 = UBound(Split(packItemSet(itemInfoList.code, packCnt), "/"))
                     For i = 0 To slashCount
                         If i = slashCount Then
                             tmpProdCode = Microsoft.VisualBasic.Mid(cutData, 1, cutData.Length)
@@ -38,21 +38,21 @@ Partial Public Class frm_Main
                             cutData = Microsoft.VisualBasic.Mid(cutData, InStr(cutData, "/") + 1, cutData.Length)
                         End If
 
-                        If tmpProdCode = ChkItemSet(0, chkCnt) And Not taken(chkCnt) Then
-                            If ChkItemSet(2, chkCnt) = packItemSet(2, packCnt) Then
-                                If ChkItemSet(3, chkCnt) = packItemSet(3, packCnt) Then
-                                    If ChkItemSet(4, chkCnt) = packItemSet(4, packCnt) Then
+                        If tmpProdCode = ChkItemSet(itemInfoList.code, chkCnt) And Not taken(chkCnt) Then
+                            If ChkItemSet(itemInfoList.count, chkCnt) = packItemSet(itemInfoList.count, packCnt) Then
+                                If ChkItemSet(itemInfoList.face, chkCnt) = packItemSet(itemInfoList.face, packCnt) Then
+                                    If ChkItemSet(itemInfoList.eye, chkCnt) = packItemSet(itemInfoList.eye, packCnt) Then
 
                                         '코드 체크 부분
                                         'string.IsNullOrEmpty() 문자가 비어있으면 true
                                         'string.IsNullOrWhiteSpace() 문자가 비어있거나 space Bar 로 구성되면 true
-                                        If ChkItemSet(5, chkCnt) = String.Empty Then
-                                            ChkItemSet(5, chkCnt) = packItemSet(5, packCnt)
+                                        If ChkItemSet(itemInfoList.id_Serial, chkCnt) = String.Empty Then
+                                            ChkItemSet(itemInfoList.id_Serial, chkCnt) = packItemSet(itemInfoList.id_Serial, packCnt)
                                         Else
                                             ' Each pack of the shipment matches the expected
                                             ' column again. Its row 5 then collects all their
                                             ' codes joined by "/".
-                                            ChkItemSet(5, chkCnt) &= "/" & packItemSet(5, packCnt)
+                                            ChkItemSet(itemInfoList.id_Serial, chkCnt) &= "/" & packItemSet(itemInfoList.id_Serial, packCnt)
                                         End If
                                         packable = True
                                         taken(chkCnt) = True
@@ -84,7 +84,7 @@ Partial Public Class frm_Main
         Else
             ' When the counts differ, only column 1 of each packed row is marked.
             For indexChk = 0 To packItemSet.GetLength(1) - 1
-                txbArrayList(indexChk, 1).BackColor = Color.Red
+                txbArrayList(indexChk, txbList.Count).BackColor = Color.Red
             Next
             gbMapPkInfo.BackColor = Color.Red
             MsgBox("항목 개수가 맞지 않습니다.", MsgBoxStyle.Critical)
@@ -96,7 +96,7 @@ Partial Public Class frm_Main
     Private Function orderSearch(ByVal codeData As String) As Boolean
         '코드데이터 텍스트 길이 체크
         '포장코드인지 아닌지 판단한다.
-        If codeData.Length = 12 Then
+        If codeData.Length = packingLength Then
             ' A 12-character code follows the packing route. Each step returns True on failure,
             ' and the first failure stops the search.
             If packingCompare(codeData) Then
@@ -136,7 +136,7 @@ Partial Public Class frm_Main
             ' Or evaluates both sides. Mid returns a shorter string on short input, so a short
             ' code reaches the message below and does not throw. firstState needs at least two
             ' elements.
-            If Microsoft.VisualBasic.Mid(codeData, 1, 7) = firstState(0) Or Microsoft.VisualBasic.Mid(codeData, 1, 3) = firstState(1) Then
+            If Microsoft.VisualBasic.Mid(codeData, 1, 7) = firstState(firstStateList.ERP) Or Microsoft.VisualBasic.Mid(codeData, 1, 3) = firstState(firstStateList.MES) Then
                 If ckbAPIUse.Checked = True Then
                     If mesRunning(codeData) Then
                         Return False
@@ -166,16 +166,16 @@ Partial Public Class frm_Main
         End If
 
         '화면구성에 필요한 부분
-        txbChkState.Text = ProdSelect(0)
+        txbChkState.Text = ProdSelect(ProdList.OrderCode)
 
         ' ProdSelect needs at least ten elements. Indices 0, 1, 3, 4, 5, 8 and 9 feed the header
         ' boxes.
-        txbChkCode.Text = ProdSelect(4)
-        txbChkOrderer.Text = ProdSelect(5)
-        txbChkAcc.Text = ProdSelect(3)
-        txbChkDate.Text = ProdSelect(1)
-        txbChkRefer.Text = ProdSelect(9)
-        txbChkAD.Text = ProdSelect(8)
+        txbChkCode.Text = ProdSelect(ProdList.OrdererCode)
+        txbChkOrderer.Text = ProdSelect(ProdList.OrdererName)
+        txbChkAcc.Text = ProdSelect(ProdList.AccountName)
+        txbChkDate.Text = ProdSelect(ProdList.BuyDate)
+        txbChkRefer.Text = ProdSelect(ProdList.Refer)
+        txbChkAD.Text = ProdSelect(ProdList.Address)
 
         Return True
     End Function
@@ -212,7 +212,7 @@ Partial Public Class frm_Main
                 ' table after parsing.
                 mesShotSearch()
                 ' Set after mesParsing because mesParsing replaces ProdSelect with a new array.
-                ProdSelect(0) = codeData
+                ProdSelect(ProdList.OrderCode) = codeData
                 Return False
             End If
 
@@ -223,15 +223,15 @@ Partial Public Class frm_Main
         For vChk = 0 To ChkItemSet.GetLength(1) - 1
             ' Backslashes are doubled first and quotes second, so the code is embedded as a MySQL
             ' string literal.
-            DBCmd = "SELECT FaceShot,EyeShot FROM " & applyPlistDB & " WHERE ItemCode = '" & Replace(Replace(ChkItemSet(0, vChk), "\", "\\"), "'", "''") & "'"
+            DBCmd = "SELECT FaceShot,EyeShot FROM " & applyPlistDB & " WHERE ItemCode = '" & Replace(Replace(ChkItemSet(itemInfoList.code, vChk), "\", "\\"), "'", "''") & "'"
             If DBQueryReader(DBCmd) <> 0 Then
-                ChkItemSet(3, vChk) = sqlDataQuery(0)
-                ChkItemSet(4, vChk) = sqlDataQuery(1)
+                ChkItemSet(itemInfoList.face, vChk) = sqlDataQuery(0)
+                ChkItemSet(itemInfoList.eye, vChk) = sqlDataQuery(1)
             Else
                 ' A product with no row in the table gets 0, the same default the consumable rows
                 ' use.
-                ChkItemSet(3, vChk) = 0
-                ChkItemSet(4, vChk) = 0
+                ChkItemSet(itemInfoList.face, vChk) = 0
+                ChkItemSet(itemInfoList.eye, vChk) = 0
             End If
         Next
     End Sub
@@ -263,16 +263,16 @@ Partial Public Class frm_Main
             Dim firstParsing As JObject = JObject.Parse(pData)
             ' apiCommand(6) is the key for the response status and also for the code field inside
             ' the nested objects.
-            tmpStr = firstParsing.SelectToken(apiCommand(6)).ToString
+            tmpStr = firstParsing.SelectToken(apiCommand(parsingCode.code)).ToString
 
             If tmpStr <> "SUCCESS" Then
                 MsgBox("Data를 불러오는데 실패하였습니다.", MsgBoxStyle.Critical)
                 Return True
             End If
 
-            tmpStr = firstParsing.SelectToken(apiCommand(0)).ToString
+            tmpStr = firstParsing.SelectToken(apiCommand(parsingCode.data)).ToString
             firstParsing = JObject.Parse(tmpStr)
-            tmpStr = firstParsing.SelectToken(apiCommand(1)).ToString
+            tmpStr = firstParsing.SelectToken(apiCommand(parsingCode.row)).ToString
 
             If tmpStr = "[]" Then
                 MsgBox("MES에 존재하지 않은 데이터입니다.", MsgBoxStyle.Exclamation)
@@ -284,20 +284,20 @@ Partial Public Class frm_Main
             For fullIndex = 0 To fullList.Count - 1
                 Dim itemData As String
                 Dim itemParse As JObject
-                itemData = fullList(fullIndex).Item(apiCommand(8)).ToString
+                itemData = fullList(fullIndex).Item(apiCommand(parsingCode.orderDetail)).ToString
 
                 ' In VB, <> Nothing on a String also treats "" as Nothing, so empty values are
                 ' skipped.
                 If itemData <> Nothing Then
                     itemParse = JObject.Parse(itemData)
-                    itemData = itemParse.SelectToken(apiCommand(9)).ToString
+                    itemData = itemParse.SelectToken(apiCommand(parsingCode.orderSheet)).ToString
                     itemParse = JObject.Parse(itemData)
-                    tmpStr = itemParse.SelectToken(apiCommand(6)).ToString
+                    tmpStr = itemParse.SelectToken(apiCommand(parsingCode.code)).ToString
 
                     'Searchpoint 문자열을 추출 후 들어온 문자열과 대조 진행
                     If tmpStr = codeData Then
                         Dim checkData As String
-                        checkData = fullList(fullIndex).Item(apiCommand(16)).ToString
+                        checkData = fullList(fullIndex).Item(apiCommand(parsingCode.state)).ToString
                         '아이템을 입력할 경우 여기서 데이터 추출이 필요하다. 데이터 추출 시 조건문 작성을 통해 해당 라인 데이터를 불러와야 한다.
                         '조건 추가 부분
                         If checkData <> "canceled" Then
@@ -313,41 +313,41 @@ Partial Public Class frm_Main
                                 ReDim Preserve ChkItemSet(11, i)
                             End If
                             'Quantity 부분
-                            ChkItemSet(5, i) = fullList(fullIndex).Item(apiCommand(2)).ToString
+                            ChkItemSet(itemInfoList.id_Serial, i) = fullList(fullIndex).Item(apiCommand(parsingCode.id)).ToString
 
                             '전표파싱 부분
-                            ProdSelect(4) = itemParse.SelectToken(apiCommand(10)).ToString 'Item Code
-                            ProdSelect(5) = itemParse.SelectToken(apiCommand(11)).ToString 'Item Name
-                            ProdSelect(6) = itemParse.SelectToken(apiCommand(12)).ToString 'item per Count
-                            ProdSelect(7) = itemParse.SelectToken(apiCommand(13)).ToString 'item set count
-                            ProdSelect(8) = itemParse.SelectToken(apiCommand(14)).ToString 'Account Destination
+                            ProdSelect(ProdList.OrdererCode) = itemParse.SelectToken(apiCommand(parsingCode.ordererCode)).ToString
+                            ProdSelect(ProdList.OrdererName) = itemParse.SelectToken(apiCommand(parsingCode.ordererName)).ToString
+                            ProdSelect(ProdList.phone) = itemParse.SelectToken(apiCommand(parsingCode.phone)).ToString
+                            ProdSelect(ProdList.zip) = itemParse.SelectToken(apiCommand(parsingCode.zip)).ToString
+                            ProdSelect(ProdList.Address) = itemParse.SelectToken(apiCommand(parsingCode.address)).ToString
 
-                            ChkItemSet(2, i) = fullList(fullIndex).Item(apiCommand(3)).ToString 'item Sequence
+                            ChkItemSet(itemInfoList.count, i) = fullList(fullIndex).Item(apiCommand(parsingCode.itemcount)).ToString
 
                             ' ProdSelect is overwritten for every accepted record, so the last
                             ' accepted record supplies the header.
-                            ProdSelect(1) = fullList(fullIndex).Item(apiCommand(4)).ToString 'Order Date
+                            ProdSelect(ProdList.BuyDate) = fullList(fullIndex).Item(apiCommand(parsingCode.regDate)).ToString
 
                             Dim orderer As String
-                            orderer = fullList(fullIndex).Item(apiCommand(5)).ToString
+                            orderer = fullList(fullIndex).Item(apiCommand(parsingCode.accuount)).ToString
                             If orderer <> Nothing Then
                                 '전표파싱 부분
                                 itemParse = JObject.Parse(orderer)
-                                ProdSelect(2) = itemParse.SelectToken(apiCommand(6)).ToString 'Client
-                                ProdSelect(3) = itemParse.SelectToken(apiCommand(7)).ToString 'Vendor
+                                ProdSelect(ProdList.AccountCode) = itemParse.SelectToken(apiCommand(parsingCode.code)).ToString 'Client
+                                ProdSelect(ProdList.AccountName) = itemParse.SelectToken(apiCommand(parsingCode.name)).ToString 'Vendor
                             Else
-                                ProdSelect(2) = String.Empty
-                                ProdSelect(3) = String.Empty
+                                ProdSelect(ProdList.AccountCode) = String.Empty
+                                ProdSelect(ProdList.AccountName) = String.Empty
                             End If
 
 
                             Dim pCode As String
-                            pCode = fullList(fullIndex).Item(apiCommand(15)).ToString
+                            pCode = fullList(fullIndex).Item(apiCommand(parsingCode.item)).ToString
                             If pCode <> Nothing Then
                                 '전표파싱 부분
                                 itemParse = JObject.Parse(pCode)
-                                ChkItemSet(0, i) = itemParse.SelectToken(apiCommand(6)).ToString 'Item Code
-                                ChkItemSet(1, i) = itemParse.SelectToken(apiCommand(7)).ToString 'Item Name
+                                ChkItemSet(itemInfoList.code, i) = itemParse.SelectToken(apiCommand(parsingCode.code)).ToString
+                                ChkItemSet(itemInfoList.name, i) = itemParse.SelectToken(apiCommand(parsingCode.name)).ToString
                             Else
                                 MsgBox("등록 데이터 중 제품이 등록되어 있지 않는 항목이 존재합니다.", MsgBoxStyle.Exclamation)
                                 Return True
@@ -360,7 +360,7 @@ Partial Public Class frm_Main
                     Else
                         ' Reports not-found only while nothing has been accepted. A later accepted
                         ' record clears the flag at the assignment after i += 1.
-                        If ChkItemSet(0, 0) = "" Then
+                        If ChkItemSet(itemInfoList.code, 0) = "" Then
                             notFoundIndex = True
 
                         End If
@@ -385,13 +385,13 @@ Partial Public Class frm_Main
     Private Function mesDateSet(ByVal codeData As String) As Boolean
         ' The code must contain firstState(1) and a "-". The date is read from the six characters
         ' between them, as yymmdd.
-        If UBound(Split(codeData, firstState(1))) > 0 Then
+        If UBound(Split(codeData, firstState(firstStateList.MES))) > 0 Then
             If UBound(Split(codeData, "-")) > 0 Then
                 Dim mesTempDate As String
                 ' The length formula assumes firstState(1) starts at position 1. For prefix "ABC"
                 ' and code "ABC240315-7": the start is 4, the length is 10 - 3 - 1 = 6, giving
                 ' "240315".
-                mesTempDate = Mid(codeData, InStr(codeData, firstState(1)) + firstState(1).Length, (InStr(codeData, "-") - firstState(1).Length - 1))
+                mesTempDate = Mid(codeData, InStr(codeData, firstState(firstStateList.MES)) + firstState(firstStateList.MES).Length, (InStr(codeData, "-") - firstState(firstStateList.MES).Length - 1))
                 If mesTempDate.Length = 6 Then
                     ' "240315" becomes "2024-03-15". Any other length is rejected.
                     mesTempDate = 20 & Mid(mesTempDate, 1, 2) & "-" _
@@ -458,47 +458,47 @@ Partial Public Class frm_Main
                         ' In state mode the consumables are added to the expected list. Otherwise
                         ' they are added to the packed list. Row 8 = 1 marks a consumable column.
                         If rdbState.Checked = True Then
-                            If ChkItemSet(0, 0) = Nothing Then
+                            If ChkItemSet(itemInfoList.code, 0) = Nothing Then
                                 ' ReDim without Preserve drops the current contents. This runs
                                 ' only when the first code cell is empty, which for Strings also
                                 ' covers "".
                                 ReDim ChkItemSet(8, 0)
-                                ChkItemSet(0, 0) = ProductCode '품번
-                                ChkItemSet(1, 0) = ProductName '품명
-                                ChkItemSet(2, 0) = cCountData(chkComIndex) '수량
-                                ChkItemSet(3, 0) = 0 'SP
-                                ChkItemSet(4, 0) = 0 'EP
-                                ChkItemSet(8, 0) = 1
+                                ChkItemSet(itemInfoList.code, 0) = ProductCode '품번
+                                ChkItemSet(itemInfoList.name, 0) = ProductName '품명
+                                ChkItemSet(itemInfoList.count, 0) = cCountData(chkComIndex) '수량
+                                ChkItemSet(itemInfoList.face, 0) = 0 'SP
+                                ChkItemSet(itemInfoList.eye, 0) = 0 'EP
+                                ChkItemSet(itemInfoList.pk_Type, 0) = 1
                             Else
                                 Dim addindex As Int16 = ChkItemSet.GetLength(1)
                                 ' ReDim Preserve needs the array's first bound to already be 8.
                                 ' Only the column count may grow.
                                 ReDim Preserve ChkItemSet(8, addindex)
-                                ChkItemSet(0, addindex) = ProductCode '품번
-                                ChkItemSet(1, addindex) = ProductName '품명
-                                ChkItemSet(2, addindex) = cCountData(chkComIndex) '수량
-                                ChkItemSet(3, addindex) = 0 'SP
-                                ChkItemSet(4, addindex) = 0 'EP
-                                ChkItemSet(8, addindex) = 1
+                                ChkItemSet(itemInfoList.code, addindex) = ProductCode '품번
+                                ChkItemSet(itemInfoList.name, addindex) = ProductName '품명
+                                ChkItemSet(itemInfoList.count, addindex) = cCountData(chkComIndex) '수량
+                                ChkItemSet(itemInfoList.face, addindex) = 0 'SP
+                                ChkItemSet(itemInfoList.eye, addindex) = 0 'EP
+                                ChkItemSet(itemInfoList.pk_Type, addindex) = 1
                             End If
                         Else
-                            If packItemSet(0, 0) = Nothing Then
+                            If packItemSet(itemInfoList.code, 0) = Nothing Then
                                 ReDim packItemSet(8, 0)
-                                packItemSet(0, 0) = ProductCode '품번
-                                packItemSet(1, 0) = ProductName '품명
-                                packItemSet(2, 0) = cCountData(chkComIndex) '수량
-                                packItemSet(3, 0) = 0 'SP
-                                packItemSet(4, 0) = 0 'EP
-                                packItemSet(8, 0) = 1
+                                packItemSet(itemInfoList.code, 0) = ProductCode '품번
+                                packItemSet(itemInfoList.name, 0) = ProductName '품명
+                                packItemSet(itemInfoList.count, 0) = cCountData(chkComIndex) '수량
+                                packItemSet(itemInfoList.face, 0) = 0 'SP
+                                packItemSet(itemInfoList.eye, 0) = 0 'EP
+                                packItemSet(itemInfoList.pk_Type, 0) = 1
                             Else
                                 Dim addindex As Int16 = packItemSet.GetLength(1)
                                 ReDim Preserve packItemSet(8, addindex)
-                                packItemSet(0, addindex) = ProductCode '품번
-                                packItemSet(1, addindex) = ProductName '품명
-                                packItemSet(2, addindex) = cCountData(chkComIndex) '수량
-                                packItemSet(3, addindex) = 0 'SP
-                                packItemSet(4, addindex) = 0 'EP
-                                packItemSet(8, addindex) = 1
+                                packItemSet(itemInfoList.code, addindex) = ProductCode '품번
+                                packItemSet(itemInfoList.name, addindex) = ProductName '품명
+                                packItemSet(itemInfoList.count, addindex) = cCountData(chkComIndex) '수량
+                                packItemSet(itemInfoList.face, addindex) = 0 'SP
+                                packItemSet(itemInfoList.eye, addindex) = 0 'EP
+                                packItemSet(itemInfoList.pk_Type, addindex) = 1
                             End If
 
 
