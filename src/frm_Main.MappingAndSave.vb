@@ -452,8 +452,8 @@ loopChkFail:
     Private Function mesDBOrderReg(ByVal nowToday As String) As Boolean
         Dim preparedDate As String
         Dim AccountCode As String
-        Dim Order_ID As String
-        Dim expectedOutCount As String
+        Dim AccountName As String
+        Dim SerialNum As String
 
         ' ProdSelect(1) must contain a space. Without one InStr gives 0, Mid gets length -1 and
         ' throws.
@@ -467,18 +467,16 @@ loopChkFail:
             AccountCode = "'" & sqlText(ProdSelect(ProdList.AccountCode)) & "'"
         End If
         If ProdSelect(ProdList.AccountName) = Nothing Then           '만약 값이 null 일 경우 db에 null 입력 과정 수행
-            Order_ID = "NULL"
+            AccountName = "NULL"
         Else
-            Order_ID = "'" & sqlText(ProdSelect(ProdList.AccountName)) & "'"
+            AccountName = "'" & sqlText(ProdSelect(ProdList.AccountName)) & "'"
         End If
 
         For i As Integer = 0 To ChkItemSet.GetLength(1) - 1             '제품 click 체크
-            ' expectedOutCount here holds the serial list from row 10 and goes into Serial_Number.
-            ' An empty value becomes NULL.
             If ChkItemSet(itemInfoList.serial, i) = Nothing Then                                '만약 값이 null 일 경우 db에 null 입력 과정 수행
-                expectedOutCount = "NULL"
+                SerialNum = "NULL"
             Else
-                expectedOutCount = "'" & sqlText(ChkItemSet(itemInfoList.serial, i)) & "'"
+                SerialNum = "'" & sqlText(ChkItemSet(itemInfoList.serial, i)) & "'"
             End If
             ' One row is inserted per item. Orderer_Name and Receiver_Name both receive
             ' ProdSelect(5), and if a later insert fails the earlier rows remain.
@@ -489,13 +487,13 @@ loopChkFail:
                 "Invoice_Number,Packing_Code,Serial_Number,release_state) " &
                 "VALUE(" &
                 "Now(),'" & sqlText(txbMapState.Text) & "','" & sqlText(preparedDate) & "'," &
-                AccountCode & "," & Order_ID & ",'" & sqlText(ProdSelect(ProdList.OrdererCode)) &
+                AccountCode & "," & AccountName & ",'" & sqlText(ProdSelect(ProdList.OrdererCode)) &
                 "','" & sqlText(ProdSelect(ProdList.OrdererName)) & "','" & sqlText(ProdSelect(ProdList.OrdererName)) & "','" & sqlText(ProdSelect(ProdList.phone)) &
                 "','" & sqlText(ProdSelect(ProdList.zip)) & "','" & sqlText(ProdSelect(ProdList.Address)) & "','" & nowToday & "'," &
                 "'" & sqlText(ChkItemSet(itemInfoList.code, i)) & "','" & sqlText(ChkItemSet(itemInfoList.name, i)) & "','" & sqlText(ChkItemSet(itemInfoList.count, i)) &
                 "','" & sqlText(ChkItemSet(itemInfoList.face, i)) & "','" & sqlText(ChkItemSet(itemInfoList.eye, i)) &
                 "','" & sqlText(txbInv.Text) & "','" & sqlText(txbMapPacking.Text) &
-                "'," & expectedOutCount & ",'release')"
+                "'," & SerialNum & ",'release')"
             If DBCommand(DBCmd) = False Then
                 Return True
             End If
