@@ -219,9 +219,6 @@ Module MySQLModule
     ''' day. Now() is read separately for each part.
     ''' </summary>
     Public Function getNowDate() As String
-        Dim nowDate As String
-
-        nowDate = Format(Year(Now()), "0000") & "-" & Format(Month(Now()), "00") & "-" & Format(DateAndTime.Day(Now()), "00")
-        Return nowDate
+        Return Format(Year(Now()), "0000") & "-" & Format(Month(Now()), "00") & "-" & Format(DateAndTime.Day(Now()), "00")
     End Function
 End Module

@@ -192,14 +192,12 @@ Partial Public Class frm_Main
     End Function
 
     Private Function orderPackingCompare(codeData As String) As String
-        Dim findOrdCode As String
         DBCmd = "SELECT Order_Code FROM " & applyOrderDB & " WHERE Packing_Code = '" & EscapeSql(codeData) & "' GROUP BY Order_Code"
         If DBQueryReader(DBCmd) Then
             ' sqlDataQuery holds one value per row here, so its length is the number of distinct
             ' orders linked to the packing code.
             If sqlDataQuery.Length = 1 Then
-                findOrdCode = sqlDataQuery(0)
-                Return findOrdCode
+                Return sqlDataQuery(0)
             Else
                 MsgBox("중복 맵핑된 고객이 존재합니다. 데이터를 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                 Return "FAIL"
@@ -549,10 +547,9 @@ Partial Public Class frm_Main
 
     Private Function delOrder_Search(ordCode As String) As Boolean
         DBCmd = "SELECT COUNT(Order_Code) FROM " & applyOrderDB & " WHERE Order_Code = '" & EscapeSql(ordCode) & "'"
-        Dim exOrder As String = DBQueryScalar(DBCmd)
         ' Only an exact count of "0" returns True. A failed query ("False") is treated as an
         ' existing order.
-        If exOrder = "0" Then
+        If DBQueryScalar(DBCmd) = "0" Then
             Return True
         End If
 

@@ -82,7 +82,7 @@ Partial Public Class frm_Main
 
             ' Only a first digit of 3, 4, 5 or 6 passes. Val turns a non-digit first character
             ' into 0, which fails.
-            Dim noChk As Short = CShort(Val(Mid(txbInv.Text, 1, 1)))
+            Dim noChk As Short = Val(Mid(txbInv.Text, 1, 1))
             If noChk <> invList.hanjin And noChk <> invList.cj And noChk <> invList.hanjin2 And noChk <> invList.cj2 Then
                 txbInv.BackColor = Color.Red
                 MsgBox("형식에 맞는 택배사가 존재하지 않습니다.", MsgBoxStyle.Exclamation)
@@ -239,7 +239,7 @@ Partial Public Class frm_Main
                 ' The query columns are shifted by one so slot 0 can hold the slip code.
                 ' ProdSelect needs at least pgDataQuery.Length + 1 slots.
                 For i As Integer = 0 To pgDataQuery.Length - 1
-                    ProdSelect(i + 1) = CStr(pgDataQuery(i))
+                    ProdSelect(i + 1) = pgDataQuery(i)
                 Next
                 ProdSelect(ProdList.OrderCode) = CodeData
 
@@ -272,7 +272,7 @@ Partial Public Class frm_Main
             If pgDBQueryReader(DBCmd) Then
                 ' pgDataQuery is flat with five values per row, so this gives the last row index.
                 ' Example: 15 values gives 15/5 - 1 = 2, which means rows 0 to 2.
-                setFullCount = CShort((pgDataQuery.Length / 5) - 1)             'SubString / 5(type) = 전체 제품 갯수
+                setFullCount = (pgDataQuery.Length / 5) - 1             'SubString / 5(type) = 전체 제품 갯수
                 Dim sumCount As Integer = 0                                 'SubString 개체 Count
 
                 '모듈 내부 변수 전체 복사 (이게 있어야 후에 DBquery 작동 가능 - 안그럼 값이 변경됨.)
@@ -295,13 +295,13 @@ Partial Public Class frm_Main
                                     GoTo loopChkFail
                                 End If
                             Case directData.code
-                                ChkItemSet(itemInfoList.code, i) = CStr(pgDataQuery(sumCount))
+                                ChkItemSet(itemInfoList.code, i) = pgDataQuery(sumCount)
                             Case directData.name
-                                ChkItemSet(itemInfoList.name, i) = CStr(pgDataQuery(sumCount))
+                                ChkItemSet(itemInfoList.name, i) = pgDataQuery(sumCount)
                             Case directData.count
-                                ChkItemSet(itemInfoList.count, i) = CStr(pgDataQuery(sumCount))
+                                ChkItemSet(itemInfoList.count, i) = pgDataQuery(sumCount)
                             Case directData.id
-                                ChkItemSet(itemInfoList.id_Serial, i) = CStr(pgDataQuery(sumCount))
+                                ChkItemSet(itemInfoList.id_Serial, i) = pgDataQuery(sumCount)
                             Case Else
                                 MsgBox("잘못된 경로 개입입니다. useAPIDirect !", MsgBoxStyle.Critical)
                                 Return False
@@ -567,7 +567,7 @@ loopChkFail:
             ' SetIdCode must be in the same order as mapping_list. Each set is sent with
             ' expectedOutCount 1 and its slip code plus "/" and the 1-based set index, because +
             ' binds before &.
-            mesReturn = apiRequest_PUT(jsonText, CStr(SetIdCode(cnt)))
+            mesReturn = apiRequest_PUT(jsonText, SetIdCode(cnt))
             If mesReturn = "-1" Then
                 MsgBox("MES에 해당 데이터가 존재하지 않습니다. 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                 Return True
@@ -642,11 +642,11 @@ loopChkFail:
                 ' Items are matched by item code first. Otherwise, if the memo in row 8 contains
                 ' the API item code, they match only when row 9 is 0.
                 If apiItemSet(itemInfoList.code, ag) = ChkItemSet(itemInfoList.code, co) Then
-                    SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), CShort(co), CShort(ag))                 'Step 3 Ser 작업 수행
+                    SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), co, ag)                 'Step 3 Ser 작업 수행
                 Else                                                                    '메모로 비교 후 ser 작업
                     If InStr(ChkItemSet(itemInfoList.pk_Type, co), apiItemSet(itemInfoList.code, ag)) > 0 Then             'Step 1) memo 비교
                         If ChkItemSet(itemInfoList.type, co) = 0 Then                                   'Step 2) apiSer, 확인 후 등록
-                            SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), CShort(co), CShort(ag))
+                            SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), co, ag)
                         End If
                     End If
                 End If
@@ -662,7 +662,7 @@ loopChkFail:
     Private Function apiItemReg(serStr As String, chkNum As Short, apiNum As Short) As String
         'Step 2 상태 체크 후 해당 제품이라면 빈자리에 시리얼 번호 등록
         If ChkItemSet(itemInfoList.type, chkNum) = 0 Then
-            Dim SpCount As Short = CShort(UBound(Split(ChkItemSet(itemInfoList.serial, chkNum), "/")))
+            Dim SpCount As Short = UBound(Split(ChkItemSet(itemInfoList.serial, chkNum), "/"))
 
             ' Row 9 of apiItemSet is set to "0" when serials were attached and "1" when they were
             ' not. mesDataReg sends serialNumber only for "0".

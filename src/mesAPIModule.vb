@@ -52,8 +52,7 @@ Module mesAPIModule
 
                 Using httpResponse As HttpWebResponse = CType(httpRequest.GetResponse(), HttpWebResponse)
                     Using streamReader As StreamReader = New StreamReader(httpResponse.GetResponseStream())
-                        Dim result = streamReader.ReadToEnd()
-                        Return result
+                        Return streamReader.ReadToEnd()
                     End Using
                 End Using
             End Using
@@ -76,13 +75,7 @@ Module mesAPIModule
             httpRequest.Headers.Add("access-token", userAccess)
 
             Dim httpResponse = CType(httpRequest.GetResponse(), HttpWebResponse)
-            Dim dataStream As Stream
-            dataStream = httpResponse.GetResponseStream()
-
-            Dim Reader As StreamReader
-            Reader = New StreamReader(dataStream)
-            Dim responseFromServer As String
-            responseFromServer = Reader.ReadToEnd()
+            Dim responseFromServer As String = New StreamReader(httpResponse.GetResponseStream()).ReadToEnd()
             httpResponse.Close()
 
             Return responseFromServer
@@ -111,9 +104,7 @@ Module mesAPIModule
                 Dim httpResponse As HttpWebResponse = CType(httpRequest.GetResponse(), HttpWebResponse)
 
                 Using streamReader As StreamReader = New StreamReader(httpResponse.GetResponseStream())
-                    Dim result As String = streamReader.ReadToEnd()
-
-                    Return result
+                    Return streamReader.ReadToEnd()
                 End Using
             End Using
         Catch ex As Exception
