@@ -1,17 +1,6 @@
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
-    '------------------------------------------------------------------------------------------------
-    'DB 사용 관리 구분 변수
-
-    '------------------------------------------------------------------------------------------------
-    'Running Step Chk
-
-    '4. SetCode Count
-
-    '------------------------------------------------------------------------------------------------
-    'Main Code Data Search
-
     Private Sub topInfoClear()
         'State Info Clear
         gbMapStInfo.BackColor = System.Drawing.SystemColors.Control
@@ -146,7 +135,6 @@ Partial Public Class frm_Main
                         If Product_Search(codeData) Then Return False
                     End If
 
-                    'cls_state_creation_api 모듈 생성
                     Call apiBackupData()
 
                     '세트코드 파싱 및 확인 (세트 코드 일 경우 코드 분할 계산)
@@ -154,7 +142,7 @@ Partial Public Class frm_Main
 
                     '매칭 목록 작성 (passing all)
                     If packListSetting(pnMapStProd, funcList.mapstate, True) Then Return False
-                Else                    '1. 그 외
+                Else                    '그 외
                     MsgBox("해당 번호의 데이터를 찾을 수 없습니다. 번호를 확인하여 주십시오.", MsgBoxStyle.Exclamation)
                     Return False
                 End If
@@ -198,15 +186,15 @@ Partial Public Class frm_Main
         Return True
     End Function
 
-    '3. Direct Query Load
+    'Direct Query Load
     Private Function useAPIDirect(ByVal CodeData As String) As Boolean
-        '1 -1. 상태 관리 모듈 생성 (세트구분 등) by API Direct
+        '상태 관리 모듈 생성 (세트구분 등) by API Direct
         If stateCodeRun_API(CodeData) Then
 
-            '2. 상태별 사전 정리 API. (Machine MES API 테이블 기본 정리.)
+            '상태별 사전 정리 API. (Machine MES API 테이블 기본 정리.)
             Call mesShotSearch()
 
-            '1 -2. 상태정보 모듈 생성 (주문자 등) by API Direct
+            '상태정보 모듈 생성 (주문자 등) by API Direct
             If stateinfoRun_API(CodeData) Then Return False
         End If
 
@@ -217,7 +205,7 @@ Partial Public Class frm_Main
         Return True
     End Function
 
-    '1 -2. 상태정보 모듈 생성 (주문자 등) API Direct Access
+    '상태정보 모듈 생성 (주문자 등) API Direct Access
     Private Function stateinfoRun_API(ByVal CodeData As String) As Boolean
 
         Try
@@ -258,7 +246,7 @@ Partial Public Class frm_Main
 
     End Function
 
-    '1 -1. 상태 관리 모듈 생성 (세트구분 등) API Direct Access
+    '상태 관리 모듈 생성 (세트구분 등) API Direct Access
     Private Function stateCodeRun_API(ByVal CodeData As String) As Boolean
         Dim setFullCount As Short
         Try
@@ -333,21 +321,20 @@ loopChkFail:
         ' Builds the release date as year-month-day with hyphens.
         Dim nowToday As String = Format(Now, "yyyy") & "-" & Format(Now, "MM") & "-" & Format(Now, "dd")
 
-        'Step. 1) 통합 등록 모듈 작성
         If ckbAPIUse.Checked Then
 
             ' This must run before mesDataReg, which builds its JSON from the apiItemSet serials
             ' filled here. 전표+송장 compares no packing, so it has no serials and sends the invoice alone.
             If Not rdbStateInv.Checked Then apiSerialData()
 
-            '1) DB 전표 번호로 세트 코드로 순서대로 API DB에 등록
+            'DB 전표 번호로 세트 코드로 순서대로 API DB에 등록
             'Updated 2020-03-27
             If mesDataReg() Then
                 Call failForm()
                 Return True
             Else
 
-                'Step 2) 데이터 베이스 적용
+                '데이터 베이스 적용
                 If mesDBOrderReg(nowToday) Then
                     Call failForm()
                     Return True
@@ -362,7 +349,7 @@ loopChkFail:
                     Return True
                 End If
             Else
-                'Step 2) DB 직접 저장
+                'DB 직접 저장
                 If dbSave(nowToday) Then
                     Call failForm()
                     Return True
@@ -399,7 +386,7 @@ loopChkFail:
         txbStateRead.ScrollToCaret()
     End Sub
 
-    '1) DB 전표 번호로 세트 코드로 순서대로 API DB에 등록
+    'DB 전표 번호로 세트 코드로 순서대로 API DB에 등록
     Private Function mesDataReg() As Boolean
         ' Only map and mass modes send PUTs. Other modes return False with no call.
         If rdbMap.Checked Or rdbMass.Checked Then                       '새로운 코드 인식.
@@ -448,7 +435,6 @@ loopChkFail:
         Return False
     End Function
 
-    'Step2) Sql 저장 구현 및 대량 작업 API 실행
     Private Function mesDBOrderReg(ByVal nowToday As String) As Boolean
         Dim preparedDate As String
         Dim AccountCode As String
@@ -502,7 +488,6 @@ loopChkFail:
         Return False
     End Function
 
-    'Api mass Reg 작성
     Private Function apiMassSave() As Boolean       'api Direct Accesss
         Dim jsonText As String
         Dim mesReturn As String
@@ -577,7 +562,6 @@ loopChkFail:
         Return False
     End Function
 
-    'Step1) Api 데이터 변환 및 데이터 작성
     Private Function apiSerialSave() As Boolean     'api 전표 직결 모드
         If rdbMap.Checked Then
             '단일 코드 1 제품 삭제 - 전용 모듈 생성
@@ -637,15 +621,15 @@ loopChkFail:
             SerCodeAdd(i) = ChkItemSet(itemInfoList.serial, i)
         Next
 
-        For ag As Integer = 0 To apiItemSet.GetLength(1) - 1                            'Step 1 상태 비교 api 관리시 하나로
-            For co As Integer = 0 To ChkItemSet.GetLength(1) - 1                        'Step 2 전표 번호로 비교
+        For ag As Integer = 0 To apiItemSet.GetLength(1) - 1                            '상태 비교 api 관리시 하나로
+            For co As Integer = 0 To ChkItemSet.GetLength(1) - 1                        '전표 번호로 비교
                 ' Items are matched by item code first. Otherwise, if the memo in row 8 contains
                 ' the API item code, they match only when row 9 is 0.
                 If apiItemSet(itemInfoList.code, ag) = ChkItemSet(itemInfoList.code, co) Then
-                    SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), co, ag)                 'Step 3 Ser 작업 수행
+                    SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), co, ag)                 'Ser 작업 수행
                 Else                                                                    '메모로 비교 후 ser 작업
-                    If InStr(ChkItemSet(itemInfoList.pk_Type, co), apiItemSet(itemInfoList.code, ag)) > 0 Then             'Step 1) memo 비교
-                        If ChkItemSet(itemInfoList.type, co) = 0 Then                                   'Step 2) apiSer, 확인 후 등록
+                    If InStr(ChkItemSet(itemInfoList.pk_Type, co), apiItemSet(itemInfoList.code, ag)) > 0 Then             'memo 비교
+                        If ChkItemSet(itemInfoList.type, co) = 0 Then                                   'apiSer, 확인 후 등록
                             SerCodeAdd(co) = apiItemReg(SerCodeAdd(co), co, ag)
                         End If
                     End If
@@ -660,7 +644,7 @@ loopChkFail:
     ''' gives row 10 "A/B" and returns "C".
     ''' </summary>
     Private Function apiItemReg(serStr As String, chkNum As Short, apiNum As Short) As String
-        'Step 2 상태 체크 후 해당 제품이라면 빈자리에 시리얼 번호 등록
+        '상태 체크 후 해당 제품이라면 빈자리에 시리얼 번호 등록
         If ChkItemSet(itemInfoList.type, chkNum) = 0 Then
             Dim SpCount As Short = UBound(Split(ChkItemSet(itemInfoList.serial, chkNum), "/"))
 
@@ -695,7 +679,7 @@ loopChkFail:
     End Function
 
     Private Function dbSaveInv(ByVal nowToday As String) As Boolean            '송장번호만 등록한다.
-        'Step 5 해당 사항이 없다면 데이터 베이스에 제품 확인 및 입력
+        '해당 사항이 없다면 데이터 베이스에 제품 확인 및 입력
         For i As Integer = 0 To ChkItemSet.GetLength(1) - 1             '제품 click 체크
             ' Every row of this slip with the item code is updated, and release_state is set to
             ' release.
