@@ -3,10 +3,6 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frm_Main
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' VB array sizes here are upper bounds. New String(8) {} holds 9 items, and New Panel(4) {}
-    ''' holds the five panels that DataSetting fills.
-    ''' </summary>
     Public Sub New()
         programName = "WELNODEX Mapping Or Search Program Ver. "
         programVer = "1.3.0"

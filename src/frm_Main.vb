@@ -10,24 +10,14 @@ Partial Public Class frm_Main
 
     'Control Array - Panel
     Private setPanel As Panel()
-    ''' <summary>
-    ''' Boolean fields in this class start False until set.
-    ''' </summary>
     Private loginState As Boolean
 
-    ''' <summary>
-    ''' Constants are fixed at compile time; a changed value takes effect only after rebuilding.
-    ''' </summary>
     Private Const stateLength As Short = 13
     Private Const packingLength As Short = 12
 
     'SQL String Command
     Private DBCmd As String
 
-    ''' <summary>
-    ''' Two-dimensional arrays stay Nothing until allocated, so indexing them before that throws
-    ''' NullReferenceException.
-    ''' </summary>
     Private txbArrayList As TextBox(,)
 
     Private mapStateOK As Boolean
@@ -56,19 +46,12 @@ Partial Public Class frm_Main
     'ERP Sales order item Code Save Array
     Private chkItem() As String
 
-    ''' <summary>
-    ''' ReDim Preserve can resize only the last dimension of these grids; changing the first
-    ''' dimension needs a plain ReDim, which discards the contents.
-    ''' </summary>
     Private ChkItemSet(,) As String
     Private packItemSet(,) As String
 
     'Invoice info Save Array
     Private apiItemSet(,) As String
 
-    ''' <summary>
-    ''' Items are typed as Object, so every read needs a cast, and value types added here are boxed.
-    ''' </summary>
     Private mapping_list As List(Of Object)
     Private btnArrayList As Button(,)
 
@@ -76,17 +59,9 @@ Partial Public Class frm_Main
     Private Const indexDefault As Short = 16
     Private Const indexRange As Short = 6
     Private Const prodMapStartCol As Short = 3
-    ''' <summary>
-    ''' These layout constants are Short, and Short times Short stays Short, so a product grows past
-    ''' 32767 and throws OverflowException; 39 times a row index of 841 already gives 32799.
-    ''' </summary>
     Private Const prodMapHeight As Short = 39
     Private Const maplocplus As Short = 5
 
-    ''' <summary>
-    ''' These arrays are also Short, so the same 32767 ceiling applies to any width or row value
-    ''' kept here.
-    ''' </summary>
     Private prodInfoWidth() As Short
     Private prodInfoRow() As Short
 
@@ -102,16 +77,8 @@ Partial Public Class frm_Main
 
     Private txbSetName() As String
     Private ProdSelect() As String
-    ''' <summary>
-    ''' A Date field starts at Date.MinValue until assigned.
-    ''' </summary>
     Private mesDate As Date
 
-    ''' <summary>
-    ''' These counters are Public, so other classes can change them; InputCnt is Long and
-    ''' InputCntVal is Integer, so copying the first into the second throws once it exceeds
-    ''' Integer.MaxValue.
-    ''' </summary>
     Public InputCnt As Long
     Public InputCntVal As Integer
 
@@ -130,10 +97,6 @@ Partial Public Class frm_Main
     Private WorkCount As Integer
     Private LeftOverCount As Integer
 
-    ''' <summary>
-    ''' TimeSpan fields start at TimeSpan.Zero, so differences or averages taken before a start time
-    ''' is set come out as zero.
-    ''' </summary>
     Private StartTime As TimeSpan
     Private EndTime As TimeSpan
     Private UseTime As TimeSpan
