@@ -371,17 +371,17 @@ Partial Public Class frm_Main
     End Function
 
     Private Function packDateSearch(DataCode As String) As Boolean
-        Dim signCode As String
+        Dim packDate As String
         DBCmd = "SELECT `Data` FROM " & applySalesDB & " WHERE PackingCode = '" & EscapeSql(DataCode) & "'"
-        signCode = DBQueryScalar(DBCmd)
-        If signCode = "False" Then
+        packDate = DBQueryScalar(DBCmd)
+        If packDate = "False" Then
             MsgBox("해당 데이터를 데이터베이스에서 찾을 수 없습니다.", MsgBoxStyle.Critical)
             Return True
         Else
             If rdbMap.Checked Then
-                txbMapPkDate.Text = signCode
+                txbMapPkDate.Text = packDate
             Else
-                txbMsPkDate.Text = signCode
+                txbMsPkDate.Text = packDate
             End If
 
         End If

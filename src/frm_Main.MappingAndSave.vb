@@ -573,7 +573,6 @@ loopChkFail:
                 For i As Integer = 0 To ChkItemSet.GetLength(1) - 1
                     If ChkItemSet(itemInfoList.serial, i) <> String.Empty Then
                         Dim apiCode As String = ChkItemSet(itemInfoList.id_Serial, i)
-                        Dim chkInvCode As String = ChkItemSet(itemInfoList.pk_Type, i)
                         Dim tempSer As String = ChkItemSet(itemInfoList.serial, i)
 
                         ' apiCode and tempSer are split in step on "/". Example: codes "11/12"
@@ -582,19 +581,19 @@ loopChkFail:
                         Dim dataNum As Integer = UBound(Split(apiCode, "/"))
                         For num As Integer = 0 To dataNum
                             Dim apiCodeAry As String
-                            Dim chkInvAry As String
+                            Dim serialAry As String
                             If num < dataNum Then
                                 apiCodeAry = Mid(apiCode, 1, InStr(apiCode, "/") - 1)
-                                chkInvAry = Mid(tempSer, 1, InStr(tempSer, "/") - 1)
+                                serialAry = Mid(tempSer, 1, InStr(tempSer, "/") - 1)
                                 apiCode = Mid(apiCode, InStr(apiCode, "/") + 1, apiCode.Length)
                                 tempSer = Mid(tempSer, InStr(tempSer, "/") + 1, tempSer.Length)
                             Else
                                 apiCodeAry = Mid(apiCode, 1, apiCode.Length)
-                                chkInvAry = Mid(tempSer, 1, tempSer.Length)
+                                serialAry = Mid(tempSer, 1, tempSer.Length)
                             End If
 
                             '입력 값 완료 확인
-                            jsonText = "{""expectedOutCount"": " & 1 & ",""serialNumber"":""" & chkInvAry & """,""invoiceNumber"":""" & txbLabelCode.Text & """}"
+                            jsonText = "{""expectedOutCount"": " & 1 & ",""serialNumber"":""" & serialAry & """,""invoiceNumber"":""" & txbLabelCode.Text & """}"
                             mesReturn = apiRequest_PUT(jsonText, apiCodeAry)
                             If mesReturn = "-1" Then
                                 MsgBox("MES에 해당 데이터가 존재하지 않습니다. 확인하여 주십시오.", MsgBoxStyle.Exclamation)

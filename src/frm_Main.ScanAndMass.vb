@@ -492,7 +492,6 @@ Partial Public Class frm_Main
                 Return False
             End If
 
-            Dim firstWord As String = Mid(codeData, 1, 1)
             If SerialCheck(codeData) = True Then
                 MsgBox("패킹 번호는 송장 번호로 사용할 수 없습니다.", 48)
                 Return False
